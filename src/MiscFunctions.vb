@@ -128,7 +128,7 @@ Public Class objButtonTable
     ''' <summary>
     ''' R and S are 1-based. The rolled and unrolled layouts are stored separately.
     ''' </summary>
-    Default Public Property Item(ByVal R As Integer, ByVal S As Integer, ByVal rolled As Boolean) As Integer
+    Default Public Property Item(ByVal R As Integer, ByVal S As Integer, Optional ByVal rolled As Boolean = False) As Integer
         Get
             If rolled Then
                 Return _Item_Rolled(R - 1, S - 1)
@@ -145,7 +145,7 @@ Public Class objButtonTable
         End Set
     End Property
 
-    Public Property ForcedPS(ByVal R As Integer, ByVal S As Integer, ByVal rolled As Boolean) As Integer
+    Public Property ForcedPS(ByVal R As Integer, ByVal S As Integer, Optional ByVal rolled As Boolean = False) As Integer
         Get
             If rolled Then
                 Return _ForcedPS_Roll(R - 1, S - 1)

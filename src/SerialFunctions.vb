@@ -804,7 +804,7 @@ Module SerialFunctions
             Else
                 For r As Integer = 1 To 16
                     For c As Integer = 1 To 8
-                        bytarr(arrindex) = BT.Value(c, r, rolled)
+                        bytarr(arrindex) = BT(c, r, rolled)
                         arrindex += 1
                     Next
                 Next
@@ -855,7 +855,7 @@ Module SerialFunctions
                 Else
                     For r As Integer = 1 To 16
                         For c As Integer = 1 To 8
-                            BT.Value(c, r, rolled) = bytarr((r - 1) * 8 + (c - 1))
+                            BT(c, r, rolled) = bytarr((r - 1) * 8 + (c - 1))
                         Next
                     Next
                 End If

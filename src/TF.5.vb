@@ -37,7 +37,7 @@ Partial Public Class TF
 		Next
 
 		' The same factory.ini file also sets FactoryRunning in Initialize.
-		If IO.File.Exists(DIR_Data & "\factory.ini") = False Then
+		If File.Exists(DIR_Data & "\factory.ini") = False Then
 			Me.MainTab.TabPages.Remove(Me.MainTab_ButtonTable)
 		Else
 			My.Computer.FileSystem.CreateDirectory(DIR_ButtonTable)
@@ -59,7 +59,7 @@ Partial Public Class TF
 		Try
 			' The manual is written only when missing, so an existing copy is kept. A failed write
 			' is ignored and startup continues.
-			If IO.File.Exists(DIR_Data & "\Minibar Manual.pdf") = False Then IO.File.WriteAllBytes(DIR_Data & "\Minibar Manual.pdf", My.Resources.Minibar_Manual)
+			If File.Exists(DIR_Data & "\Minibar Manual.pdf") = False Then File.WriteAllBytes(DIR_Data & "\Minibar Manual.pdf", My.Resources.Minibar_Manual)
 		Catch
 		End Try
 
@@ -201,28 +201,28 @@ Partial Public Class TF
 			TSSL_MainStatus.Text = "READING DATA"
 			Refresh()
 			TSPB_SerialProgress.Visible = True
-			SerError = False
+			SerialError.SerError = False
 
 			'start an ONLINE transaction logger. some input will fire commands if not online
 			Online = True	'turned back off on failure
 			TB_UnitName.Text = DOWNLOAD_UnitName(Nothing)
 			' The download functions report failure through SerError. Throwing here skips every
 			' later download, and those values keep the defaults that Initialize just set.
-			If SerError = True Then Throw New Exception
+			If SerialError.SerError = True Then Throw New Exception
 			'When a serial command is executed, the value will go up twice, then back down 1. 
 			'this is a trick to get around the delay of the RichTextBox drawing
 			TSPB_Increment_Trick()
 
 			TB_SerialNumber.Text = DOWNLOAD_SerialNumber(Nothing)
-			If SerError = True Then Throw New Exception
+			If SerialError.SerError = True Then Throw New Exception
 			TSPB_Increment_Trick()
 
 			ChB_BasePourTimesOnPS1.Checked = DOWNLOAD_BasePourTimesOnPS1(Nothing)
-			If SerError = True Then Throw New Exception
+			If SerialError.SerError = True Then Throw New Exception
 			TSPB_Increment_Trick()
 
 			TB_POS.Text = DOWNLOAD_POS()
-			If SerError = True Then Throw New Exception
+			If SerialError.SerError = True Then Throw New Exception
 			TSPB_Increment_Trick()
 
 			
@@ -231,18 +231,18 @@ Partial Public Class TF
 
 			For x = 1 To 16
 				Liquid.Item(x) = DOWNLOAD_LiquidItem(x, Nothing)
-				If SerError = True Then Throw New Exception()
+				If SerialError.SerError = True Then Throw New Exception()
 				TSPB_Increment_Trick()
 			Next
 
 			For x = 1 To MAX_COCKTAILS
 				Cocktail.Item(x) = DOWNLOAD_CocktailItem(x, Nothing)
-				If SerError = True Then Throw New Exception()
+				If SerialError.SerError = True Then Throw New Exception()
 				TSPB_Increment_Trick()
 			Next
 			'download button table for POS1
 			NewButtonTable = DOWNLOAD_ButtonTable(False, False, Nothing)
-			If SerError = True Then Throw New Exception()
+			If SerialError.SerError = True Then Throw New Exception()
 			TSPB_Increment_Trick()
 
 			For i = 1 To 8
@@ -255,7 +255,7 @@ Partial Public Class TF
 
 			'download button table for POS2
 			NewButtonTable = DOWNLOAD_ButtonTable(True, False, Nothing)
-			If SerError = True Then Throw New Exception()
+			If SerialError.SerError = True Then Throw New Exception()
 			TSPB_Increment_Trick()
 
 			For i = 1 To 8
@@ -266,7 +266,7 @@ Partial Public Class TF
 
 			'download FORCEDPS table for POS1
 			NewButtonTable = DOWNLOAD_ButtonTable(False, True, Nothing)
-			If SerError = True Then Throw New Exception()
+			If SerialError.SerError = True Then Throw New Exception()
 			TSPB_Increment_Trick()
 
 			For i = 1 To 8
@@ -276,7 +276,7 @@ Partial Public Class TF
 			Next
 			'download FORCEDPS table for POS2
 			NewButtonTable = DOWNLOAD_ButtonTable(True, True, Nothing)
-			If SerError = True Then Throw New Exception()
+			If SerialError.SerError = True Then Throw New Exception()
 			TSPB_Increment_Trick()
 			For i = 1 To 8
 				For ii = 1 To 16

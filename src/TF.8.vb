@@ -62,7 +62,7 @@ Partial Public Class TF
             ButtRow.CreateCells(DGV_ButtTable)
             ButtRow.HeaderCell.Value = "S" & S
             For I = 1 To 8
-                ButtRow.Cells(I - 1).Value = ButtTableIntToString(ButtonTable.Table(I, S, ChB_Rolled.Checked))
+                ButtRow.Cells(I - 1).Value = ButtTableIntToString(ButtonTable(I, S, ChB_Rolled.Checked))
             Next
             DGV_ButtTable.Rows.Add(ButtRow)
         Next
@@ -120,7 +120,7 @@ Partial Public Class TF
 
         With DGV_ButtTable.CurrentCell
             ' The grid is zero-based and the table is one-based, hence the +1 on both indexes.
-            ButtonTable.Table(.ColumnIndex + 1, .RowIndex + 1, ChB_Rolled.Checked) = ButtTableStringToInt(.Value)
+            ButtonTable(.ColumnIndex + 1, .RowIndex + 1, ChB_Rolled.Checked) = ButtTableStringToInt(.Value)
         End With
     End Sub
 
@@ -155,7 +155,7 @@ Partial Public Class TF
         DisableEvents = True
         For I = 1 To 8
             For S = 1 To 16
-                DGV_ButtTable(I - 1, S - 1).Value = ButtTableIntToString(ButtonTable.Table(I, S, ChB_Rolled.Checked))
+                DGV_ButtTable(I - 1, S - 1).Value = ButtTableIntToString(ButtonTable(I, S, ChB_Rolled.Checked))
                 DGV_ButtonTable_ForcedPS(I - 1, S - 1).Value = ButtTableIntToString(ButtonTable.ForcedPS(I, S, ChB_Rolled.Checked))
             Next
         Next

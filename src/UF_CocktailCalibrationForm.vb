@@ -130,10 +130,10 @@ Public Class UF_CocktailCalibrationForm
 
         With DGV_CocktailCalibration
             'one of the cells was just changed, so update the relevant value
-            TF.Cocktail(CurrentCockNum).Ingredient(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value).PourSize(1) = CInt(.Item("DGV_CocktailCalibration_Time_PS1", e.RowIndex).Value)
-            TF.Cocktail(CurrentCockNum).Ingredient(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value).PourSize(2) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS2", e.RowIndex).Value)
-            TF.Cocktail(CurrentCockNum).Ingredient(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value).PourSize(3) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS3", e.RowIndex).Value)
-            TF.Cocktail(CurrentCockNum).Ingredient(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value).PourSize(4) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS4", e.RowIndex).Value)
+            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourSize(1) = CInt(.Item("DGV_CocktailCalibration_Time_PS1", e.RowIndex).Value)
+            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourSize(2) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS2", e.RowIndex).Value)
+            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourSize(3) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS3", e.RowIndex).Value)
+            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourSize(4) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS4", e.RowIndex).Value)
         End With
 
         UPLOAD_CocktailItem(TF.Cocktail(CurrentCockNum), Nothing)  'send the newly edited cocktail to the minibar
