@@ -177,7 +177,7 @@ Partial Public Class TF
         Dim ItemNum As Integer = FindUnusedCocktail()
         If ItemNum = -1 Then Exit Sub 'This shouldn't happen because of the disabled button
 
-        Cocktail(ItemNum).Initialize(0)
+        Cocktail(ItemNum).Initialize(ItemNum)
         Cocktail(ItemNum).Used = True
 
         Call RefreshTab_Main_Cocktail()
