@@ -64,3 +64,32 @@ Public Class objSerialError
     Public Property ErrorSource As String = ""
     Public Property ErrorType As String = ""
 End Class
+''' <summary>
+''' The pour counts of one liquid (shots) or cocktail for pour sizes 1-4, with what they poured,
+''' cost and brought in.
+''' </summary>
+Public Class objPourCount
+    Public Property Number As Integer
+    Public Property Name As String
+    Public Property Type As Integer
+    Public Property Amount_Actual As Decimal
+    Public Property TotalCost As Decimal
+    Public Property TotalRetail As Decimal
+
+    Dim _Count(4) As Integer
+
+    Default Public Property Item(ByVal ps As Integer) As Integer
+        Get
+            Return _Count(ps)
+        End Get
+        Set(ByVal value As Integer)
+            _Count(ps) = value
+        End Set
+    End Property
+
+    Public ReadOnly Property TotalProfit As Decimal
+        Get
+            Return TotalRetail - TotalCost
+        End Get
+    End Property
+End Class

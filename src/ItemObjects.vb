@@ -1,0 +1,289 @@
+''' <summary>
+''' One liquid slot of the unit: name, pour device, cost and four pour sizes. Amounts are in
+''' ounces, times in ms; the unit keeps amounts x296, prices and cost x100.
+''' </summary>
+Public Class objLiquid
+    Public Property Used As Boolean
+    Public Property Number As Integer
+    Public Property Name As String
+    Public Property PourDevice As Integer
+    Public Property CostPerL As Decimal
+
+    Dim _PourAmount(4) As Decimal
+    Dim _PourTime(4) As Integer
+    Dim _PLU(4) As Integer
+    Dim _Price(4) As Decimal
+
+    ''' <summary>
+    ''' The same price as CostPerL, per ounce (TF.mlPerOz ml to the ounce).
+    ''' </summary>
+    Public Property CostPerOz As Decimal
+        Get
+            Return CostPerL * TF.mlPerOz / 1000
+        End Get
+        Set(ByVal value As Decimal)
+            CostPerL = value * 1000 / TF.mlPerOz
+        End Set
+    End Property
+
+    Public Property PourAmount(ByVal ps As Integer) As Decimal
+        Get
+            Return _PourAmount(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            _PourAmount(ps) = value
+        End Set
+    End Property
+
+    Public Property PourTime(ByVal ps As Integer) As Integer
+        Get
+            Return _PourTime(ps)
+        End Get
+        Set(ByVal value As Integer)
+            _PourTime(ps) = value
+        End Set
+    End Property
+
+    Public Property PLU(ByVal ps As Integer) As Integer
+        Get
+            Return _PLU(ps)
+        End Get
+        Set(ByVal value As Integer)
+            _PLU(ps) = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The retail price of pour size ps; Price and Retail are the same value.
+    ''' </summary>
+    Default Public Property Item(ByVal ps As Integer) As Decimal
+        Get
+            Return _Price(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            _Price(ps) = value
+        End Set
+    End Property
+
+    Public Property Price(ByVal ps As Integer) As Decimal
+        Get
+            Return Item(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            Item(ps) = value
+        End Set
+    End Property
+
+    Public Property Retail(ByVal ps As Integer) As Decimal
+        Get
+            Return Item(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            Item(ps) = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' A clean, unused slot numbered n. Slot 0 stands for "no liquid" in cocktail ingredients.
+    ''' </summary>
+    Public Sub Initialize(ByVal n As Integer)
+        Used = False
+        Number = n
+        Name = If(n = 0, "**NONE**", "")
+        PourDevice = 0
+        CostPerL = 0
+        For ps = 1 To 4
+            _PourAmount(ps) = 0
+            _PourTime(ps) = TF.Default_Cal
+            _PLU(ps) = 0
+            _Price(ps) = 0
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Compares what the unit stores, at the unit's scale. Two unused slots are equal.
+    ''' </summary>
+    Public Function IsEqualTo(ByVal LIQ As objLiquid) As Boolean
+        If Not Used AndAlso Not LIQ.Used Then Return True
+        If Used <> LIQ.Used OrElse Number <> LIQ.Number OrElse UnitText(Name, 24) <> UnitText(LIQ.Name, 24) Then Return False
+        If PourDevice <> LIQ.PourDevice OrElse Math.Round(CostPerL * 100) <> Math.Round(LIQ.CostPerL * 100) Then Return False
+        For ps = 1 To 4
+            If PLU(ps) <> LIQ.PLU(ps) OrElse Math.Round(Item(ps) * 100) <> Math.Round(LIQ(ps) * 100) Then Return False
+            If Math.Round(PourAmount(ps) * TF.OunceCal) <> Math.Round(LIQ.PourAmount(ps) * TF.OunceCal) OrElse PourTime(ps) <> LIQ.PourTime(ps) Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' A name as the unit keeps it: its first length characters, trimmed.
+    ''' </summary>
+    Friend Shared Function UnitText(ByVal text As String, ByVal length As Integer) As String
+        Return Trim(RemoveNonStringChars(Left(text, length)))
+    End Function
+End Class
+
+''' <summary>
+''' One of a cocktail's six ingredients: which liquid, and its amount (ounces) and pour time (ms)
+''' at each pour size.
+''' </summary>
+Public Class objIngredient
+    Public Property LiquidNumber As Integer
+
+    Dim _PourAmount(4) As Decimal
+    Dim _PourTime(4) As Integer
+
+    Public Sub New()
+        For ps = 1 To 4
+            _PourTime(ps) = TF.Default_Cal
+        Next
+    End Sub
+
+    Public ReadOnly Property Name As String
+        Get
+            Return TF.Liquid(LiquidNumber).Name
+        End Get
+    End Property
+
+    Public Property PourAmount(ByVal ps As Integer) As Decimal
+        Get
+            Return _PourAmount(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            _PourAmount(ps) = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The pour time of pour size ps; PourSize and the default property are the same value.
+    ''' </summary>
+    Public Property PourTime(ByVal ps As Integer) As Integer
+        Get
+            Return _PourTime(ps)
+        End Get
+        Set(ByVal value As Integer)
+            _PourTime(ps) = value
+        End Set
+    End Property
+
+    Public Property PourSize(ByVal ps As Integer) As Integer
+        Get
+            Return PourTime(ps)
+        End Get
+        Set(ByVal value As Integer)
+            PourTime(ps) = value
+        End Set
+    End Property
+
+    Default Public Property Item(ByVal ps As Integer) As Integer
+        Get
+            Return PourTime(ps)
+        End Get
+        Set(ByVal value As Integer)
+            PourTime(ps) = value
+        End Set
+    End Property
+End Class
+
+''' <summary>
+''' One cocktail slot of the unit: name, six ingredients, and PLU and retail price per pour size.
+''' </summary>
+Public Class objCocktail
+    Public Property Used As Boolean
+    Public Property Number As Integer
+    Public Property Name As String
+    Public Ingredient(TF.MAX_INGREDIENTS) As objIngredient
+
+    Dim _PLU(4) As Integer
+    Dim _Price(4) As Decimal
+
+    Public Sub New()
+        Initialize(0)
+    End Sub
+
+    Public Property PLU(ByVal ps As Integer) As Integer
+        Get
+            Return _PLU(ps)
+        End Get
+        Set(ByVal value As Integer)
+            _PLU(ps) = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The retail price of pour size ps; Price and Retail are the same value.
+    ''' </summary>
+    Default Public Property Item(ByVal ps As Integer) As Decimal
+        Get
+            Return _Price(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            _Price(ps) = value
+        End Set
+    End Property
+
+    Public Property Price(ByVal ps As Integer) As Decimal
+        Get
+            Return Item(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            Item(ps) = value
+        End Set
+    End Property
+
+    Public Property Retail(ByVal ps As Integer) As Decimal
+        Get
+            Return Item(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            Item(ps) = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' What the ingredients of one pour of size ps cost.
+    ''' </summary>
+    Public ReadOnly Property Cost(ByVal ps As Integer) As Decimal
+        Get
+            Dim total As Decimal = 0
+            For i = 1 To TF.MAX_INGREDIENTS
+                If Ingredient(i).LiquidNumber <> 0 Then total += Ingredient(i).PourAmount(ps) * TF.Liquid(Ingredient(i).LiquidNumber).CostPerOz
+            Next
+            Return total
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' A clean, unused slot numbered n, its ingredients set to no liquid.
+    ''' </summary>
+    Public Sub Initialize(ByVal n As Integer)
+        Used = False
+        Number = n
+        Name = ""
+        For i = 1 To TF.MAX_INGREDIENTS
+            Ingredient(i) = New objIngredient
+        Next
+        For ps = 1 To 4
+            _PLU(ps) = 0
+            _Price(ps) = 0
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Compares what the unit stores, at the unit's scale. Two unused slots are equal.
+    ''' </summary>
+    Public Function IsEqualTo(ByVal COCK As objCocktail) As Boolean
+        If Not Used AndAlso Not COCK.Used Then Return True
+        If Used <> COCK.Used OrElse Number <> COCK.Number OrElse objLiquid.UnitText(Name, 25) <> objLiquid.UnitText(COCK.Name, 25) Then Return False
+        For i = 1 To TF.MAX_INGREDIENTS
+            If Ingredient(i).LiquidNumber <> COCK.Ingredient(i).LiquidNumber Then Return False
+        Next
+        For ps = 1 To 4
+            If PLU(ps) <> COCK.PLU(ps) OrElse Math.Round(Item(ps) * 100) <> Math.Round(COCK(ps) * 100) Then Return False
+            For i = 1 To TF.MAX_INGREDIENTS
+                If Math.Round(Ingredient(i).PourAmount(ps) * TF.OunceCal) <> Math.Round(COCK.Ingredient(i).PourAmount(ps) * TF.OunceCal) Then Return False
+                If Ingredient(i).PourTime(ps) <> COCK.Ingredient(i).PourTime(ps) Then Return False
+            Next
+        Next
+        Return True
+    End Function
+End Class
