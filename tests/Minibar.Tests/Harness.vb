@@ -1,0 +1,105 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+''' <summary>
+''' Runs the program's main form, as My.Forms gives it, on one UI thread, and answers the message
+''' boxes and dialogs it opens.
+''' </summary>
+Friend Module Harness
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private UiThread As Thread
+    Private Clicker As System.Windows.Forms.Timer
+
+    ''' <summary>The text of every message box shown, in order.</summary>
+    Friend ReadOnly Messages As New List(Of String)
+    ''' <summary>The answers the next message boxes get; OK when empty.</summary>
+    Friend ReadOnly Answers As New Queue(Of DialogResult)
+    ''' <summary>Run once on the next modal dialog that is not a message box.</summary>
+    Friend OnDialog As Action(Of Form)
+
+    Friend Sub OnUi(ByVal body As Action)
+        SyncLock Work
+            If UiThread Is Nothing Then
+                UiThread = New Thread(Sub()
+                                          For Each a In Work.GetConsumingEnumerable()
+                                              a()
+                                          Next
+                                      End Sub)
+                UiThread.SetApartmentState(ApartmentState.STA)
+                UiThread.IsBackground = True
+                UiThread.Start()
+            End If
+        End SyncLock
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        Work.Add(Sub()
+                     Try
+                         body()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        done.Wait()
+        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' A new main form, shown as the program shows it; "Look for MiniBar Unit?" gets findUnit.
+    ''' </summary>
+    Friend Function StartProgram(Optional ByVal factory As Boolean = False, Optional ByVal findUnit As DialogResult = DialogResult.No) As TF
+        If Clicker Is Nothing Then
+            Clicker = New System.Windows.Forms.Timer With {.Interval = 30}
+            AddHandler Clicker.Tick, AddressOf AnswerDialogs
+            Clicker.Start()
+        End If
+        Minibar.My.MyProject.Forms.TF = Nothing
+        Dim f As TF = Minibar.My.MyProject.Forms.TF
+        Dim ini As String = f.DIR_Data & "\factory.ini"
+        IO.Directory.CreateDirectory(f.DIR_Data)
+        If factory Then IO.File.WriteAllText(ini, "") Else IO.File.Delete(ini)
+        Messages.Clear()
+        Answers.Clear()
+        Answers.Enqueue(findUnit)
+        f.Show()
+        Return f
+    End Function
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each d As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If d.GetType().Name = "MessageBoxForm" Then
+                If d.DialogResult <> DialogResult.None Then Continue For
+                Messages.Add(CStr(d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)))
+                d.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            ElseIf d.Modal AndAlso OnDialog IsNot Nothing Then
+                Dim handler = OnDialog
+                OnDialog = Nothing
+                handler(d)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Calls a private member of the program, such as a click handler.</summary>
+    Friend Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Dim m = target.GetType().GetMethod(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance)
+        Try
+            Return m.Invoke(target, args)
+        Catch ex As TargetInvocationException
+            ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Return Nothing
+        End Try
+    End Function
+
+    Friend Sub Click(ByVal target As Object, ByVal handler As String)
+        Invoke(target, handler, Nothing, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Makes a cell current and gives it a value, as an edit in the grid does.</summary>
+    Friend Sub SetCell(ByVal grid As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal value As Object)
+        grid.CurrentCell = grid(col, row)
+        grid.CurrentCell.Value = value
+    End Sub
+End Module
