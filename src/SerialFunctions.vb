@@ -663,10 +663,9 @@ Module SerialFunctions
                     Dim bytarr() As Byte = Ser_WaitForBytesW_CHK(EXTM_COCKTAIL_ITEMS_Length + 1, 250)
                     With COCK
                         .Number = num
-                        ' Number is set before this check, so an unused slot still reports the
-                        ' requested number.
+                        ' An unused slot still reports the requested number.
                         If bytarr(0) = 255 Then
-                            COCK.Initialize(0)
+                            COCK.Initialize(num)
                             Return COCK
                         End If
                         .Used = True
