@@ -1,48 +1,13 @@
 ''' <summary>
-''' One liquid slot of the unit: name, pour device, cost and four pour sizes. Amounts are in
-''' ounces, times in ms; the unit keeps amounts x296, prices and cost x100.
+''' What liquid and cocktail slots share: slot number, name, and PLU and retail price per pour size.
 ''' </summary>
-Public Class objLiquid
+Public MustInherit Class objItem
     Public Property Used As Boolean
     Public Property Number As Integer
     Public Property Name As String
-    Public Property PourDevice As Integer
-    Public Property CostPerL As Decimal
 
-    Dim _PourAmount(4) As Decimal
-    Dim _PourTime(4) As Integer
-    Dim _PLU(4) As Integer
-    Dim _Price(4) As Decimal
-
-    ''' <summary>
-    ''' The same price as CostPerL, per ounce (TF.mlPerOz ml to the ounce).
-    ''' </summary>
-    Public Property CostPerOz As Decimal
-        Get
-            Return CostPerL * TF.mlPerOz / 1000
-        End Get
-        Set(ByVal value As Decimal)
-            CostPerL = value * 1000 / TF.mlPerOz
-        End Set
-    End Property
-
-    Public Property PourAmount(ByVal ps As Integer) As Decimal
-        Get
-            Return _PourAmount(ps)
-        End Get
-        Set(ByVal value As Decimal)
-            _PourAmount(ps) = value
-        End Set
-    End Property
-
-    Public Property PourTime(ByVal ps As Integer) As Integer
-        Get
-            Return _PourTime(ps)
-        End Get
-        Set(ByVal value As Integer)
-            _PourTime(ps) = value
-        End Set
-    End Property
+    Protected _PLU(4) As Integer
+    Protected _Price(4) As Decimal
 
     Public Property PLU(ByVal ps As Integer) As Integer
         Get
@@ -84,6 +49,56 @@ Public Class objLiquid
     End Property
 
     ''' <summary>
+    ''' A name as the unit keeps it: its first length characters, trimmed.
+    ''' </summary>
+    Protected Shared Function UnitText(ByVal text As String, ByVal length As Integer) As String
+        Return Trim(RemoveNonStringChars(Left(text, length)))
+    End Function
+End Class
+
+''' <summary>
+''' One liquid slot of the unit: name, pour device, cost and four pour sizes. Amounts are in
+''' ounces, times in ms; the unit keeps amounts x296, prices and cost x100.
+''' </summary>
+Public Class objLiquid
+    Inherits objItem
+    Public Property PourDevice As Integer
+    Public Property CostPerL As Decimal
+
+    Dim _PourAmount(4) As Decimal
+    Dim _PourTime(4) As Integer
+
+    ''' <summary>
+    ''' The same price as CostPerL, per ounce (TF.mlPerOz ml to the ounce).
+    ''' </summary>
+    Public Property CostPerOz As Decimal
+        Get
+            Return CostPerL * TF.mlPerOz / 1000
+        End Get
+        Set(ByVal value As Decimal)
+            CostPerL = value * 1000 / TF.mlPerOz
+        End Set
+    End Property
+
+    Public Property PourAmount(ByVal ps As Integer) As Decimal
+        Get
+            Return _PourAmount(ps)
+        End Get
+        Set(ByVal value As Decimal)
+            _PourAmount(ps) = value
+        End Set
+    End Property
+
+    Public Property PourTime(ByVal ps As Integer) As Integer
+        Get
+            Return _PourTime(ps)
+        End Get
+        Set(ByVal value As Integer)
+            _PourTime(ps) = value
+        End Set
+    End Property
+
+    ''' <summary>
     ''' A clean, unused slot numbered n. Slot 0 stands for "no liquid" in cocktail ingredients.
     ''' </summary>
     Public Sub Initialize(ByVal n As Integer)
@@ -114,12 +129,6 @@ Public Class objLiquid
         Return True
     End Function
 
-    ''' <summary>
-    ''' A name as the unit keeps it: its first length characters, trimmed.
-    ''' </summary>
-    Friend Shared Function UnitText(ByVal text As String, ByVal length As Integer) As String
-        Return Trim(RemoveNonStringChars(Left(text, length)))
-    End Function
 End Class
 
 ''' <summary>
@@ -188,56 +197,12 @@ End Class
 ''' One cocktail slot of the unit: name, six ingredients, and PLU and retail price per pour size.
 ''' </summary>
 Public Class objCocktail
-    Public Property Used As Boolean
-    Public Property Number As Integer
-    Public Property Name As String
+    Inherits objItem
     Public Ingredient(TF.MAX_INGREDIENTS) As objIngredient
-
-    Dim _PLU(4) As Integer
-    Dim _Price(4) As Decimal
 
     Public Sub New()
         Initialize(0)
     End Sub
-
-    Public Property PLU(ByVal ps As Integer) As Integer
-        Get
-            Return _PLU(ps)
-        End Get
-        Set(ByVal value As Integer)
-            _PLU(ps) = value
-        End Set
-    End Property
-
-    ''' <summary>
-    ''' The retail price of pour size ps; Price and Retail are the same value.
-    ''' </summary>
-    Default Public Property Item(ByVal ps As Integer) As Decimal
-        Get
-            Return _Price(ps)
-        End Get
-        Set(ByVal value As Decimal)
-            _Price(ps) = value
-        End Set
-    End Property
-
-    Public Property Price(ByVal ps As Integer) As Decimal
-        Get
-            Return Item(ps)
-        End Get
-        Set(ByVal value As Decimal)
-            Item(ps) = value
-        End Set
-    End Property
-
-    Public Property Retail(ByVal ps As Integer) As Decimal
-        Get
-            Return Item(ps)
-        End Get
-        Set(ByVal value As Decimal)
-            Item(ps) = value
-        End Set
-    End Property
 
     ''' <summary>
     ''' What the ingredients of one pour of size ps cost.
@@ -273,7 +238,7 @@ Public Class objCocktail
     ''' </summary>
     Public Function IsEqualTo(ByVal COCK As objCocktail) As Boolean
         If Not Used AndAlso Not COCK.Used Then Return True
-        If Used <> COCK.Used OrElse Number <> COCK.Number OrElse objLiquid.UnitText(Name, 25) <> objLiquid.UnitText(COCK.Name, 25) Then Return False
+        If Used <> COCK.Used OrElse Number <> COCK.Number OrElse UnitText(Name, 25) <> UnitText(COCK.Name, 25) Then Return False
         For i = 1 To TF.MAX_INGREDIENTS
             If Ingredient(i).LiquidNumber <> COCK.Ingredient(i).LiquidNumber Then Return False
         Next

@@ -97,6 +97,14 @@ Friend Module Harness
         Invoke(target, handler, Nothing, EventArgs.Empty)
     End Sub
 
+    ''' <summary>A pour made at the unit, typed into the stand-in that stubs/with-unit.sh starts.</summary>
+    Friend Sub PourAtUnit(ByVal line As String)
+        Using fifo As New IO.StreamWriter(New IO.FileStream(If(Environment.GetEnvironmentVariable("UNIT_POURS"), "/tmp/minibar-pours"), IO.FileMode.Open, IO.FileAccess.Write))
+            fifo.Write(line & vbLf)
+        End Using
+        Threading.Thread.Sleep(300)
+    End Sub
+
     ''' <summary>Makes a cell current and gives it a value, as an edit in the grid does.</summary>
     Friend Sub SetCell(ByVal grid As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal value As Object)
         grid.CurrentCell = grid(col, row)

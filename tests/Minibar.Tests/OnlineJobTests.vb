@@ -5,14 +5,6 @@
 Public Class OnlineJobTests
     Const UnitPort As String = "/dev/ttyUSB7"
 
-    ''' <summary>A pour made at the unit, typed into the stand-in.</summary>
-    Private Sub PourAtUnit(ByVal line As String)
-        Using fifo As New IO.StreamWriter(New IO.FileStream(If(Environment.GetEnvironmentVariable("UNIT_POURS"), "/tmp/minibar-pours"), IO.FileMode.Open, IO.FileAccess.Write))
-            fifo.Write(line & vbLf)
-        End Using
-        Threading.Thread.Sleep(300)
-    End Sub
-
     Private Function OnlineProgram(Optional ByVal factory As Boolean = False) As TF
         Dim f = StartProgram(factory, DialogResult.Yes)
         Assert.Equal("ONLINE", f.TSSL_MainStatus.Text)

@@ -3,13 +3,6 @@
 ''' </summary>
 Public Class ReportAndCalibrationTests
 
-    Private Sub PourAtUnit(ByVal line As String)
-        Using fifo As New IO.StreamWriter(New IO.FileStream(If(Environment.GetEnvironmentVariable("UNIT_POURS"), "/tmp/minibar-pours"), IO.FileMode.Open, IO.FileAccess.Write))
-            fifo.Write(line & vbLf)
-        End Using
-        Threading.Thread.Sleep(300)
-    End Sub
-
     ''' <summary>Vodka (liquid 5) and a Screwdriver (cocktail 6) written to the unit.</summary>
     Private Function ProgramWithSetup() As TF
         Dim f = StartProgram(findUnit:=DialogResult.Yes)
