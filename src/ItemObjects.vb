@@ -6,8 +6,8 @@ Public MustInherit Class objItem
     Public Property Number As Integer
     Public Property Name As String
 
-    Protected _PLU(4) As Integer
-    Protected _Price(4) As Decimal
+    Dim _PLU(4) As Integer
+    Dim _Price(4) As Decimal
 
     Public Property PLU(ByVal ps As Integer) As Integer
         Get
@@ -49,10 +49,27 @@ Public MustInherit Class objItem
     End Property
 
     ''' <summary>
-    ''' A name as the unit keeps it: its first length characters, trimmed.
+    ''' Makes the slot unused, numbered n, with the given name and no PLUs or prices.
     ''' </summary>
-    Protected Shared Function UnitText(ByVal text As String, ByVal length As Integer) As String
-        Return Trim(RemoveNonStringChars(Left(text, length)))
+    Protected Sub ClearSlot(ByVal n As Integer, ByVal blankName As String)
+        Used = False
+        Number = n
+        Name = blankName
+        Array.Clear(_PLU, 0, _PLU.Length)
+        Array.Clear(_Price, 0, _Price.Length)
+    End Sub
+
+    ''' <summary>
+    ''' Whether slot, name (as the unit keeps its first nameLength characters, trimmed) and each
+    ''' pour size's PLU and price (x100) are what the unit stores for other too.
+    ''' </summary>
+    Protected Function SameSlot(ByVal other As objItem, ByVal nameLength As Integer) As Boolean
+        If Used <> other.Used OrElse Number <> other.Number Then Return False
+        If Trim(RemoveNonStringChars(Left(Name, nameLength))) <> Trim(RemoveNonStringChars(Left(other.Name, nameLength))) Then Return False
+        For ps = 1 To 4
+            If PLU(ps) <> other.PLU(ps) OrElse Math.Round(Item(ps) * 100) <> Math.Round(other(ps) * 100) Then Return False
+        Next
+        Return True
     End Function
 End Class
 
@@ -102,16 +119,12 @@ Public Class objLiquid
     ''' A clean, unused slot numbered n. Slot 0 stands for "no liquid" in cocktail ingredients.
     ''' </summary>
     Public Sub Initialize(ByVal n As Integer)
-        Used = False
-        Number = n
-        Name = If(n = 0, "**NONE**", "")
+        ClearSlot(n, If(n = 0, "**NONE**", ""))
         PourDevice = 0
         CostPerL = 0
         For ps = 1 To 4
             _PourAmount(ps) = 0
             _PourTime(ps) = TF.Default_Cal
-            _PLU(ps) = 0
-            _Price(ps) = 0
         Next
     End Sub
 
@@ -120,10 +133,8 @@ Public Class objLiquid
     ''' </summary>
     Public Function IsEqualTo(ByVal LIQ As objLiquid) As Boolean
         If Not Used AndAlso Not LIQ.Used Then Return True
-        If Used <> LIQ.Used OrElse Number <> LIQ.Number OrElse UnitText(Name, 24) <> UnitText(LIQ.Name, 24) Then Return False
-        If PourDevice <> LIQ.PourDevice OrElse Math.Round(CostPerL * 100) <> Math.Round(LIQ.CostPerL * 100) Then Return False
+        If Not SameSlot(LIQ, 24) OrElse PourDevice <> LIQ.PourDevice OrElse Math.Round(CostPerL * 100) <> Math.Round(LIQ.CostPerL * 100) Then Return False
         For ps = 1 To 4
-            If PLU(ps) <> LIQ.PLU(ps) OrElse Math.Round(Item(ps) * 100) <> Math.Round(LIQ(ps) * 100) Then Return False
             If Math.Round(PourAmount(ps) * TF.OunceCal) <> Math.Round(LIQ.PourAmount(ps) * TF.OunceCal) OrElse PourTime(ps) <> LIQ.PourTime(ps) Then Return False
         Next
         Return True
@@ -221,15 +232,9 @@ Public Class objCocktail
     ''' A clean, unused slot numbered n, its ingredients set to no liquid.
     ''' </summary>
     Public Sub Initialize(ByVal n As Integer)
-        Used = False
-        Number = n
-        Name = ""
+        ClearSlot(n, "")
         For i = 1 To TF.MAX_INGREDIENTS
             Ingredient(i) = New objIngredient
-        Next
-        For ps = 1 To 4
-            _PLU(ps) = 0
-            _Price(ps) = 0
         Next
     End Sub
 
@@ -238,12 +243,11 @@ Public Class objCocktail
     ''' </summary>
     Public Function IsEqualTo(ByVal COCK As objCocktail) As Boolean
         If Not Used AndAlso Not COCK.Used Then Return True
-        If Used <> COCK.Used OrElse Number <> COCK.Number OrElse UnitText(Name, 25) <> UnitText(COCK.Name, 25) Then Return False
+        If Not SameSlot(COCK, 25) Then Return False
         For i = 1 To TF.MAX_INGREDIENTS
             If Ingredient(i).LiquidNumber <> COCK.Ingredient(i).LiquidNumber Then Return False
         Next
         For ps = 1 To 4
-            If PLU(ps) <> COCK.PLU(ps) OrElse Math.Round(Item(ps) * 100) <> Math.Round(COCK(ps) * 100) Then Return False
             For i = 1 To TF.MAX_INGREDIENTS
                 If Math.Round(Ingredient(i).PourAmount(ps) * TF.OunceCal) <> Math.Round(COCK.Ingredient(i).PourAmount(ps) * TF.OunceCal) Then Return False
                 If Ingredient(i).PourTime(ps) <> COCK.Ingredient(i).PourTime(ps) Then Return False
