@@ -82,8 +82,8 @@ Module FileFunctions
     ''' <param name="SourceDirectory">The path of the directory to copy the files from</param>
     ''' <param name="DestinationDirectory">The path of the directory to copy the files to</param>
     Friend Sub CopyFilestoDirectory(ByVal SourceDirectory As String, ByVal DestinationDirectory As String)
-        ' The first failed copy ends the loop. Files already copied stay, and no error reaches the
-        ' caller. File.Copy does not overwrite, so an existing destination file counts as a
+        ' The first failed copy ends the loop and its error reaches the caller. Files already
+        ' copied stay. File.Copy does not overwrite, so an existing destination file counts as a
         ' failure.
         Try
             ' Only files directly in the folder are copied; subfolders are not.
@@ -95,6 +95,7 @@ Module FileFunctions
                 System.IO.File.Copy(files(i), DestinationDirectory & "\" & files(i).Substring(files(i).LastIndexOf("\") + 1))
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

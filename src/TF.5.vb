@@ -308,15 +308,21 @@ Partial Public Class TF
 
 		DisableEvents = True
 
-		Initialize()
-
 
 		If File.Exists(filename) = True Then
 			'get a single node document
 			Dim xmlDoc = New XmlDocument
 			' No external resources are resolved while loading.
 			xmlDoc.XmlResolver = Nothing
-			xmlDoc.Load(filename)
+			' The current data is cleared only once the file has been read.
+			Try
+				xmlDoc.Load(filename)
+			Catch ex As XmlException
+				MessageBox.Show("Not a readable setup file: " & ex.Message)
+				DisableEvents = False
+				Exit Sub
+			End Try
+			Initialize()
 			' Only the first two dot-separated parts of the root's first attribute are kept, so
 			' "2.20.3" becomes the Decimal 2.2.
 			Dim xmlNode = xmlDoc.SelectSingleNode("unitsetup")

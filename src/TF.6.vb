@@ -31,7 +31,13 @@ Partial Public Class TF
 
         If File.Exists(filename) Then
             Dim xmlfile As New XmlDocument
-            xmlfile.Load(filename)
+            Try
+                xmlfile.Load(filename)
+            Catch ex As XmlException
+                MessageBox.Show("Not a readable setup file: " & ex.Message)
+                DisableEvents = False
+                Exit Sub
+            End Try
 
             Dim myXML As XmlNode 'for reading single nodes
 
@@ -126,6 +132,7 @@ Partial Public Class TF
             ds.SerialNumber = DOWNLOAD_SerialNumber(Nothing)
             If SerialError.SerError = True Then Throw New Exception
             DOWNLOAD_PourList(ds, Nothing)
+            If SerialError.SerError = True Then Throw New Exception
         Catch ex As Exception
             MessageBox.Show("Serial Error. Check Cable")
             goodtogo = False
@@ -134,7 +141,7 @@ Partial Public Class TF
         If goodtogo = True Then
             ' Example: DIR_Reports\Pour Report_BAR1_1234_<time>.pdf. The name and serial come from
             ' the unit.
-            Dim reportFilename As String = DIR_Reports & "\" & "Pour Report_" & ds.UnitName & "_" & ds.SerialNumber & "_" & MakeDateTimeFilenameAppropriate(ds.Time) & ".pdf"
+            Dim reportFilename As String = DIR_Reports & "\" & "Pour Report_" & RemoveIllegalCharsfromFilename(ds.UnitName) & "_" & ds.SerialNumber & "_" & MakeDateTimeFilenameAppropriate(ds.Time) & ".pdf"
             WriteReportFilefromPourReport(reportFilename, ds)
 
             ' Runs only after the PDF exists, so tallies are never cleared without a report on
@@ -184,6 +191,7 @@ Partial Public Class TF
         If COMport Is Nothing Then
             MessageBox.Show("No Unit Found")
             RefreshUI_UnitOffline()
+            DisableEvents = False
         Else
             ReadDataFromUnit()
             DisableEvents = False
@@ -479,34 +487,36 @@ Partial Public Class TF
         With DGV_Main_LIQ
             Dim itemnum As Integer = .Item("DGV_Main_LIQ_ItemNum", .CurrentRow.Index).Value
             ' A TopMost owner form keeps the confirmation box in front.
-            If MessageBox.Show(New Form With {.TopMost = True}, "This will remove item " & itemnum & "-" & Liquid(itemnum).Name & vbNewLine & vbNewLine & "Continue?", "Remove Liquid", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            Using owner As New Form With {.TopMost = True}
+                If MessageBox.Show(owner, "This will remove item " & itemnum & "-" & Liquid(itemnum).Name & vbNewLine & vbNewLine & "Continue?", "Remove Liquid", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            End Using
 
             'DELETE AND DESELECT
             Dim conflictlist As List(Of Integer) = CocktailConflicts(itemnum)
-            If conflictlist.Count > 0 Then
-                Dim message As String = "The item you are trying to remove is used in the cocktails below." & vbNewLine & "Removing this item will remove the ingredient from these cocktails." & vbNewLine & "Do you want to remove the item?"
-                For Each conf As Integer In conflictlist
-                    message = message & vbNewLine & conf & "-" & Cocktail(conf).Name
-                Next
-                If MessageBox.Show(message, "Cocktail Conflict", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then Exit Sub
-
-                For Each conf As Integer In conflictlist
-                    Dim cock As objCocktail = Cocktail(conf)
-                    For i As Integer = 1 To 6
-                        ' Ingredient slots are 1 to 6. Liquid number 0 leaves the slot with no
-                        ' liquid.
-                        If cock.Ingredient(i).LiquidNumber = itemnum Then cock.Ingredient(i).LiquidNumber = 0
-                    Next
-                    ' Affected cocktails are uploaded before the liquid itself is cleared.
-                    If Online = True Then DCUPLOAD_CocktailItem(Cocktail(conf), Nothing)
-                    cock = Nothing
-                Next
-            End If
-
-            Liquid(itemnum).Initialize(0)
-            ' Initialize(0) clears the slot. The number is set back so the slot keeps its index.
-            Liquid(itemnum).Number = itemnum
             Try
+                If conflictlist.Count > 0 Then
+                    Dim message As String = "The item you are trying to remove is used in the cocktails below." & vbNewLine & "Removing this item will remove the ingredient from these cocktails." & vbNewLine & "Do you want to remove the item?"
+                    For Each conf As Integer In conflictlist
+                        message = message & vbNewLine & conf & "-" & Cocktail(conf).Name
+                    Next
+                    If MessageBox.Show(message, "Cocktail Conflict", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then Exit Sub
+
+                    For Each conf As Integer In conflictlist
+                        Dim cock As objCocktail = Cocktail(conf)
+                        For i As Integer = 1 To 6
+                            ' Ingredient slots are 1 to 6. Liquid number 0 leaves the slot with no
+                            ' liquid.
+                            If cock.Ingredient(i).LiquidNumber = itemnum Then cock.Ingredient(i).LiquidNumber = 0
+                        Next
+                        ' Affected cocktails are uploaded before the liquid itself is cleared.
+                        If Online = True Then DCUPLOAD_CocktailItem(Cocktail(conf), Nothing)
+                        cock = Nothing
+                    Next
+                End If
+
+                Liquid(itemnum).Initialize(0)
+                ' Initialize(0) clears the slot. The number is set back so the slot keeps its index.
+                Liquid(itemnum).Number = itemnum
                 If Online = True Then DCUPLOAD_LiquidItem(Liquid(itemnum), Nothing)
             Catch
                 If SerialError.SerError = True Then

@@ -56,6 +56,7 @@ Partial Public Class TF
                 Else
                     MessageBox.Show("UPLOAD Error: Non-Serial Problem")
                 End If
+                DisableEvents = OldDisableEvents
                 Exit Sub
             End Try
 
@@ -183,7 +184,9 @@ Partial Public Class TF
         Call RefreshTab_Main_Cocktail()
 
         'highlight newly added item
-        DGV_Main_COCK.CurrentCell = DGV_Main_COCK.Item(1, DGV_Main_COCK.RowCount - 1)
+        For Each r As DataGridViewRow In DGV_Main_COCK.Rows
+            If CInt(r.Cells(0).Value) = ItemNum Then DGV_Main_COCK.CurrentCell = r.Cells(1)
+        Next
         Call DGV_Main_COCK_SelectionChanged(Nothing, Nothing)
         Call RefreshTab_PLU()
         Call RefreshTab_Cost_Retail()
@@ -251,6 +254,7 @@ Partial Public Class TF
                 Else
                     MessageBox.Show("UPLOAD Error: Non-Serial Problem")
                 End If
+                DisableEvents = False
                 Exit Sub
             End Try
 
@@ -351,7 +355,7 @@ Partial Public Class TF
         With DGV_Ingredient_Time
             ' The name column here is only a mirror of the amounts grid, so changes to it are not
             ' stored or uploaded.
-            If .Columns(.CurrentCell.ColumnIndex).Name = "DGV_Ingredient_Time_Name" Then Exit Sub
+            If .Columns(e.ColumnIndex).Name = "DGV_Ingredient_Time_Name" Then Exit Sub
             Dim ItemRow As Integer = .CurrentRow.Index
 
             'Update Data
@@ -606,6 +610,7 @@ Partial Public Class TF
             Else
                 MessageBox.Show("UPLOAD Error: Non-Serial Problem")
             End If
+            DisableEvents = OldDisableEvents
             Exit Sub
         End Try
 

@@ -58,8 +58,9 @@ Public Class UF_CalibrationForm
     Private Sub CalcButt_Click(sender As Object, e As EventArgs) Handles BUTT_ReCalc.Click
         If NUD_ActPour.Value <> 0 Then
             ' Scales time by requested over actual volume: 1000 ms asking 30.0 ml but pouring 25.0
-            ' gives 1200 ms. A zero actual pour is skipped to avoid dividing by it.
-            NUD_PourTime.Value = CInt(Convert.ToDouble(NUD_PourTime.Value) * TB_RequestedPour.Text / Convert.ToDouble(NUD_ActPour.Value))
+            ' gives 1200 ms. A zero actual pour is skipped to avoid dividing by it, and a result
+            ' above the 65535 ms maximum is held at it.
+            NUD_PourTime.Value = CInt(Math.Min(Convert.ToDouble(NUD_PourTime.Value) * TB_RequestedPour.Text / Convert.ToDouble(NUD_ActPour.Value), NUD_PourTime.Maximum))
 
             BUTT_Enter_Click(Nothing, Nothing)
         End If

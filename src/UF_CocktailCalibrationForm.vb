@@ -93,11 +93,12 @@ Public Class UF_CocktailCalibrationForm
 
     Private Sub BUTT_ReCalc_Cocktail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BUTT_ReCalc_Cocktail.Click
         Dim tempIngredient As objIngredient
+        ' A measured 0 is skipped to avoid dividing by it.
+        If NUD_ActPour_Cocktail.Value = 0 Then Exit Sub
 
         tempIngredient = TF.Cocktail(CurrentCockNum).Ingredient(CurrentIngNum)
         ' New time = old time × requested ÷ measured, e.g. 2000 ms with 44.4 ml requested and 37.0
-        ' ml measured gives 2400 ms. The requested value is the rounded "0.0" text, and a measured
-        ' 0 makes CInt overflow.
+        ' ml measured gives 2400 ms. The requested value is the rounded "0.0" text.
         tempIngredient.PourSize(CInt(CB_ActivePS.Text)) = CInt(tempIngredient.PourSize(CInt(CB_ActivePS.Text)) * (CDbl(TB_RequestedPour_Cocktail.Text) / CDbl(NUD_ActPour_Cocktail.Value)))
         PourInstrumentsVisible(False)
         ' Refills the grid so the recalculated time is shown.
