@@ -149,14 +149,10 @@ Module SerialFunctions
 
 
     Friend Sub WriteByteArraytoSerialPort(ByVal ByteArray() As Byte)
-        ' Each byte becomes one character of the string written to the port.
+        ' The bytes go to the port as they are, whatever its text encoding.
         TF.SerialPort1.DiscardOutBuffer() 'clear the output buffer so this device doesnt take XON signal and send all data instantaneously
 
-        Dim S As String = ""
-        For i = 0 To UBound(ByteArray)
-            S &= Chr(ByteArray(i))
-        Next
-        TF.SerialPort1.Write(S)
+        TF.SerialPort1.Write(ByteArray, 0, ByteArray.Length)
     End Sub
 
     'writes byte array then returns true if we get ack within waittimems milliseconds. retries 3 times 
@@ -166,7 +162,7 @@ Module SerialFunctions
             TF.SerialPort1.ReadExisting() 'try to clear serial port buffer. (sserialcheck success also does this after ack
             WriteByteArraytoSerialPort(bytearray)
             ' With the default WaitTimeMS of 0, the reply is polled once after about 10 ms.
-            If SerialCheckSuccess(WaitTimeMS) Then Return True
+            If SerialCheckSuccess(WaitTimeMS) = 6 Then Return True
             Threading.Thread.Sleep(250)
         Next
         Return False
@@ -231,7 +227,7 @@ Module SerialFunctions
     End Function
 
     Friend Function UPLOAD_SerialNumber(Optional ByVal COMport As String = Nothing) As String
-        ReadySerialPort(COMport)
+        If Not ReadySerialPort(COMport) Then Return "**NONE**"
         Dim timenow As Date = Date.Now
         Dim bytearr(11) As Byte
         bytearr(0) = Asc(">"c)
@@ -336,8 +332,8 @@ Module SerialFunctions
         End If
     End Function
 
-    Friend Function DOWNLOAD_POS() As String
-        ReadySerialPort()
+    Friend Function DOWNLOAD_POS(Optional ByVal COMport As String = Nothing) As String
+        Dim PortReady As Boolean = ReadySerialPort(COMport)
         Dim posarray(4) As Byte
         Dim POSstring As String = "FAIL"
         Dim baud_rate As String = Nothing
@@ -349,7 +345,7 @@ Module SerialFunctions
         Dim i As Integer = 0
 
         With TF.SerialPort1
-            While Not (Gotdata Or i = 3)
+            While PortReady AndAlso Not (Gotdata Or i = 3)
                 .Write("@p")
                 ' This 5-byte reply carries no checksum. An unknown name or baud code clears
                 ' Gotdata, so the request is repeated, up to 3 times in all.
@@ -477,7 +473,7 @@ Module SerialFunctions
             For i As Integer = 1 To 3
                 ' Clearing gets a longer 500 ms wait for its reply and is tried 3 times.
                 TF.SerialPort1.Write("@T")
-                If SerialCheckSuccess(500) Then Return True
+                If SerialCheckSuccess(500) = 6 Then Return True
             Next
         End If
         Return False
@@ -514,7 +510,7 @@ Module SerialFunctions
         Dim leng As Integer
 
         Dim gotack As Boolean = False
-        If ReadySerialPort() Then
+        If ReadySerialPort(COMport) Then
             For i = 0 To (name.Length - 1) 'assign letters to name array by ascii code
                 UnitnameArray(i + 2) = Asc(name.Substring(i, 1))
             Next
@@ -841,7 +837,7 @@ Module SerialFunctions
             Threading.Thread.Sleep(20)
 
             ' This reply has no checksum. If 128 bytes do not arrive within the wait, BT is
-            ' returned unfilled and SerError is left as ReadySerialPort set it.
+            ' returned unfilled and SerError is set.
             If Ser_WaitForBytes(INTM_BUTTONTABLE_Length, 1000) Then
                 TF.SerialPort1.Read(bytarr, 0, INTM_BUTTONTABLE_Length)
                 If forcedpoursize Then
@@ -858,6 +854,8 @@ Module SerialFunctions
                         Next
                     Next
                 End If
+            Else
+                TF.SerialError.SerError = True
             End If
 
             Return BT
@@ -932,7 +930,7 @@ Module SerialFunctions
     'For Calibration
 
     Friend Function SERIAL_SendCalRequest(ByVal Direction As Boolean) As Boolean
-        ReadySerialPort()
+        If Not ReadySerialPort() Then Return False
 
         Dim NewByteAdd(2) As Byte
         ' 64, 67 is "@C". The third byte is 1 for one direction and 0 for the other.
@@ -950,7 +948,7 @@ Module SerialFunctions
     End Function
 
     Friend Function SERIAL_PourLiquid(ByVal liq As Integer, ByVal pourms As Integer) As Boolean
-        ReadySerialPort()
+        If Not ReadySerialPort() Then Return False
 
         Dim NewByteAdd(4) As Byte
         ' 64, 88 is "@X", followed by the liquid number and the pour time.
@@ -1008,7 +1006,7 @@ Module SerialFunctions
         For x = 1 To RetryMax
             UPLOAD_CocktailItem(COCK, COMport)
             If TF.SerialError.SerError Then Throw New Exception
-            Dim retval As objCocktail = DOWNLOAD_CocktailItem(COCK.Number, Nothing)
+            Dim retval As objCocktail = DOWNLOAD_CocktailItem(COCK.Number, COMport)
             If TF.SerialError.SerError Then Throw New Exception
             If retval.IsEqualTo(COCK) Then Exit Sub
         Next x
@@ -1022,7 +1020,7 @@ Module SerialFunctions
         For x = 1 To RetryMax
             UPLOAD_POS(POSstring, COMport)
             If TF.SerialError.SerError Then Throw New Exception
-            Dim retval As String = DOWNLOAD_POS()
+            Dim retval As String = DOWNLOAD_POS(COMport)
             If TF.SerialError.SerError Then Throw New Exception
             If retval = POSstring Then Exit Sub
         Next x
@@ -1050,7 +1048,7 @@ Module SerialFunctions
         For x = 1 To RetryMax
             UPLOAD_UnitName(name, COMport)
             If TF.SerialError.SerError Then Throw New Exception
-            Dim retval As String = DOWNLOAD_UnitName(Nothing)
+            Dim retval As String = DOWNLOAD_UnitName(COMport)
             If TF.SerialError.SerError Then Throw New Exception
             ' The read-back is trimmed, so a name with leading or trailing spaces never matches.
             If retval = name Then Exit Sub

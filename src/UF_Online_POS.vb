@@ -68,8 +68,8 @@ Public Class UF_Online_POS
         'I'm going to try polling the Controller 20 times for a valid answer, 
         'thereby avoiding the BS that happens every once and a while.
         Dim ReadSuccess As Boolean = False
-        ' Up to 20 attempts of 35 ms plus 25 ms, about 1.2 s in total, before failing. Only
-        ' exactly five waiting bytes count as an answer.
+        ' Up to 20 attempts of 35 ms plus 25 ms, about 1.2 s in total, before failing. Five
+        ' waiting bytes or more count as an answer, so one that arrived late is read too.
         Dim loopcounter As Integer = 0
         'note this serial read actually returns five bytes.
         'Byte 2 = POS type
@@ -80,7 +80,7 @@ Public Class UF_Online_POS
             TF.SerialPort1.Write(WriteValue)
             'we need to wait about 35 to 40 milliseconds for the Serial Port to receive characters.  (frankly I HOPE you can trust the CPU.)
             System.Threading.Thread.Sleep(35)
-            If TF.SerialPort1.BytesToRead = 5 Then
+            If TF.SerialPort1.BytesToRead >= 5 Then
                 ReadSuccess = True
                 Dim ReadElements(4) As Byte
                 TF.SerialPort1.Read(ReadElements, 0, 5)
