@@ -4,7 +4,8 @@
 # /dev/ttyUSB7 (the program's side) and $UNIT_LINE (the unit's side), starts the unit there with
 # its standard input read from the FIFO $UNIT_POURS, and runs the given command (default: the
 # program) with the machine's own /dev/ttyS0 masked. NO_UNIT=1 leaves the line without a unit.
-# Pours at the unit: echo "L 3 2" > /tmp/minibar-pours (liquid 3, pour size 2); "C 5 1" a cocktail.
+# Pours at the unit: echo "L 3 2" > /tmp/minibar-pours (liquid 3, pour size 2); "C 5 1" a cocktail;
+# OFF and ON work its power switch.
 set -euo pipefail
 here=$(cd "$(dirname "$0")" && pwd)
 root=$(dirname "$here")

@@ -2,7 +2,7 @@
 ' as the program uses it on one end of a pseudo-terminal pair, keeps what is written to it and
 ' gives it back. Usage: MinibarUnit <line> <hardware version>, e.g. MinibarUnit /tmp/unit 1.30.
 ' Pours made at the unit are typed on standard input, one a line: "L n s" pours liquid n at pour
-' size s, "C n s" cocktail n.
+' size s, "C n s" cocktail n; "OFF" and "ON" work its power switch.
 Imports System.IO
 Imports System.Threading
 
@@ -22,6 +22,7 @@ Module Unit
     ReadOnly Tables As New Dictionary(Of Char, Byte())
     ReadOnly Tally(255) As Integer
     Dim Calibrating As Boolean
+    Dim PoweredOff As Boolean
 
     ' Frame lengths, command included, of what the program writes.
     ReadOnly Frames As New Dictionary(Of String, Integer) From {
@@ -48,6 +49,7 @@ Module Unit
         Do
             Dim count = Line.Read(chunk, 0, chunk.Length)
             If count = 0 Then Thread.Sleep(10) : Continue Do
+            If PoweredOff Then Continue Do
             pending.AddRange(chunk.Take(count))
             SyncLock Gate
                 Do While pending.Count >= 2
@@ -171,6 +173,7 @@ Module Unit
         Do
             Dim typed = Console.ReadLine()
             If typed Is Nothing Then Exit Do
+            If {"OFF", "ON"}.Contains(typed.Trim().ToUpper()) Then PoweredOff = typed.Trim().ToUpper() = "OFF" : Continue Do
             Dim parts = typed.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
             If parts.Length = 3 AndAlso "LC".Contains(parts(0).ToUpper()) Then
                 SyncLock Gate

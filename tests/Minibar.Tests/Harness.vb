@@ -97,8 +97,10 @@ Friend Module Harness
         Invoke(target, handler, Nothing, EventArgs.Empty)
     End Sub
 
-    ''' <summary>A pour made at the unit, typed into the stand-in that stubs/with-unit.sh starts.</summary>
-    Friend Sub PourAtUnit(ByVal line As String)
+    ''' <summary>
+    ''' Typed at the stand-in that stubs/with-unit.sh starts: a pour made at the unit, or OFF/ON.
+    ''' </summary>
+    Friend Sub TypeAtUnit(ByVal line As String)
         Using fifo As New IO.StreamWriter(New IO.FileStream(If(Environment.GetEnvironmentVariable("UNIT_POURS"), "/tmp/minibar-pours"), IO.FileMode.Open, IO.FileAccess.Write))
             fifo.Write(line & vbLf)
         End Using
@@ -111,3 +113,48 @@ Friend Module Harness
         grid.CurrentCell.Value = value
     End Sub
 End Module
+
+''' <summary>
+''' A unit that answers each of the given commands with the given bytes and nothing else, on its
+''' own socat pseudo-terminal pair; Heard keeps the command of each frame it was sent.
+''' </summary>
+Friend Class ScriptedUnit
+    Implements IDisposable
+    Friend ReadOnly Port As String = "/tmp/minibar-scripted"
+    Friend ReadOnly Heard As New List(Of String)
+    Private ReadOnly Link As Process
+    Private ReadOnly Line As IO.FileStream
+
+    Friend Sub New(ByVal replies As Dictionary(Of String, Byte()))
+        IO.File.Delete(Port)
+        IO.File.Delete(Port & "-unit")
+        Link = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & Port & " pty,raw,echo=0,link=" & Port & "-unit") With {.UseShellExecute = False})
+        Dim until = Date.Now.AddSeconds(5)
+        Do Until IO.File.Exists(Port) AndAlso IO.File.Exists(Port & "-unit") OrElse Date.Now > until
+            Thread.Sleep(50)
+        Loop
+        Line = New IO.FileStream(Port & "-unit", IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite, 1)
+        Dim answering As New Thread(Sub()
+                                        Dim chunk(1023) As Byte
+                                        Try
+                                            Do
+                                                Dim count = Line.Read(chunk, 0, chunk.Length)
+                                                If count < 2 Then Thread.Sleep(10) : Continue Do
+                                                Dim command = Chr(chunk(0)) & Chr(chunk(1))
+                                                SyncLock Heard
+                                                    Heard.Add(command)
+                                                End SyncLock
+                                                If replies.ContainsKey(command) Then Line.Write(replies(command), 0, replies(command).Length) : Line.Flush()
+                                            Loop
+                                        Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is ObjectDisposedException
+                                        End Try
+                                    End Sub) With {.IsBackground = True}
+        answering.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Link.Kill()
+        Link.WaitForExit()
+        Line.Dispose()
+    End Sub
+End Class

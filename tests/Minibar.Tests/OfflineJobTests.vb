@@ -140,6 +140,13 @@ Public Class OfflineJobTests
                  Assert.Equal("Tequila", f.Cocktail(9).Ingredient(2).Name)
                  Assert.Equal({21, 252, 255}, {f.ButtonTable(3, 5, True), f.ButtonTable.ForcedPS(8, 16), f.ButtonTable(1, 1)})
                  Assert.Equal(1, f.DGV_Main_LIQ.RowCount)
+
+                 IO.File.WriteAllText(file, "not a setup")
+                 Invoke(f, "LoadSetup", file)
+                 Invoke(f, "LOAD_ButtonTable", file)
+                 Assert.Equal("Tequila", f.Liquid(4).Name)
+                 Assert.Equal(21, f.ButtonTable(3, 5, True))
+                 Assert.False(f.DisableEvents)
              End Sub)
     End Sub
 

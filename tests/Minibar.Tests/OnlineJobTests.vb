@@ -26,6 +26,15 @@ Public Class OnlineJobTests
                  Assert.Equal("No Unit Found", Messages.Last())
                  Assert.Equal("offline", f.TSSL_MainStatus.Text)
                  Assert.Equal("*NO UNIT CONNECTED*", f.TB_UnitName.Text)
+
+                 TypeAtUnit("OFF")
+                 Try
+                     Click(f, "BUTT_FindUnit_Click")
+                 Finally
+                     TypeAtUnit("ON")
+                 End Try
+                 Assert.Equal("No Unit Found", Messages.Last())
+                 Assert.False(f.DisableEvents)
              End Sub)
     End Sub
 
@@ -63,6 +72,8 @@ Public Class OnlineJobTests
                  f.ButtonTable(8, 16, True) = 64
                  f.ButtonTable.ForcedPS(1, 16, True) = 253
                  Dim liq = f.Liquid(16), cock = f.Cocktail(48)
+                 ' As on a machine whose ANSI code page is UTF-8; prices and times hold bytes above 127.
+                 f.SerialPort1.Encoding = Text.Encoding.UTF8
                  Click(f, "WriteToUnitToolStripMenuItem_Click")
                  Assert.Equal(1, Messages.Count)
 
@@ -98,6 +109,24 @@ Public Class OnlineJobTests
                  SetCell(f.DGV_Main_COCK, 1, crow, "Negroni" & cslot)
                  SetCell(f.DGV_Ingredient_Amounts, 1, 2, "Gin" & slot)
                  Assert.Equal(slot, DOWNLOAD_CocktailItem(cslot).Ingredient(3).LiquidNumber)
+                 Assert.DoesNotContain(Messages, Function(m) m.Contains("Error"))
+
+                 f.COMport = "/dev/ttyUSB99"
+                 SetCell(f.DGV_Main_COCK, 1, crow, "Sour" & cslot)
+                 Assert.False(f.DisableEvents)
+                 f.MainTab.SelectedTab = f.MainTab_Liquid
+                 f.DGV_Main_LIQ.CurrentCell = f.DGV_Main_LIQ(1, row)
+                 SetCell(f.DGV_Main_LIQ_PS, 2, 1, "1800")
+                 Assert.False(f.DisableEvents)
+                 SetCell(f.DGV_Items_PLU, 3, row, "78")
+                 Assert.False(f.DisableEvents)
+                 Click(f, "BUTT_LIQ_Remove_Click")
+                 Assert.Equal(4, Messages.Where(Function(m) m.StartsWith("*Serial Error*")).Count())
+                 Messages.Clear()
+                 f.COMport = UnitPort
+                 f.SerialError.SerError = False
+                 f.MainTab.SelectedTab = f.MainTab_Cocktails
+                 f.DGV_Main_COCK.CurrentCell = f.DGV_Main_COCK(1, crow)
                  Click(f, "BUTT_COCK_Remove_Click")
                  Assert.False(DOWNLOAD_CocktailItem(cslot).Used)
 
@@ -136,6 +165,11 @@ Public Class OnlineJobTests
                  Assert.Equal({"NEW UNIT", "**NONE**"}, {DOWNLOAD_UnitName(), DOWNLOAD_POS()})
                  Assert.StartsWith("040000" & (Date.Now.Year - 2000).ToString("X2"), f.TB_SerialNumber.Text)
                  Assert.Equal(DOWNLOAD_SerialNumber(), f.TB_SerialNumber.Text)
+
+                 f.COMport = "/dev/ttyUSB99"
+                 Click(f, "SetSerialNumberToolStripMenuItem_Click")
+                 Assert.Equal("Serial Error: UPLOAD_SerialNumber", Messages(Messages.Count - 2))
+                 Assert.EndsWith("Cannot Open /dev/ttyUSB99", Messages.Last())
              End Sub)
     End Sub
 
@@ -146,7 +180,7 @@ Public Class OnlineJobTests
                  f.Liquid(2).Initialize(2)
                  f.Liquid(2).Used = True
                  DCUPLOAD_LiquidItem(f.Liquid(2))
-                 PourAtUnit("L 2 3")
+                 TypeAtUnit("L 2 3")
                  Dim before As New objPourReport
                  DOWNLOAD_PourList(before)
                  Assert.Equal(1, before.Shots.Single(Function(s) s.Number = 2)(3))
@@ -158,6 +192,11 @@ Public Class OnlineJobTests
                  DOWNLOAD_PourList(after)
                  Assert.Empty(after.Shots)
                  Assert.Equal(2, Messages.Count)
+
+                 Using unit As New ScriptedUnit(New Dictionary(Of String, Byte()) From {{"@T", New Byte() {21}}})
+                     Assert.False(ClearMemory(unit.Port))
+                     Assert.Equal(3, unit.Heard.Count)
+                 End Using
              End Sub)
     End Sub
 
@@ -182,6 +221,11 @@ Public Class OnlineJobTests
                  Assert.True(DOWNLOAD_ButtonTable(False, False).IsEqualTo(f.ButtonTable, False, False))
                  Assert.True(DOWNLOAD_ButtonTable(False, True).IsEqualTo(f.ButtonTable, False, True))
                  Assert.Equal(5, DOWNLOAD_ButtonTable(True, False)(2, 2, True))
+
+                 Using unit As New ScriptedUnit(New Dictionary(Of String, Byte()) From {{"@b", New Byte(99) {}}})
+                     DOWNLOAD_ButtonTable(False, False, unit.Port)
+                     Assert.True(f.SerialError.SerError)
+                 End Using
              End Sub)
     End Sub
 

@@ -25,9 +25,9 @@ Public Class ReportAndCalibrationTests
     Public Sub GetReportWritesThePdfThenClearsTheTallies()
         OnUi(Sub()
                  Dim f = ProgramWithSetup()
-                 PourAtUnit("L 5 1")
-                 PourAtUnit("L 5 1")
-                 PourAtUnit("C 6 2")
+                 TypeAtUnit("L 5 1")
+                 TypeAtUnit("L 5 1")
+                 TypeAtUnit("C 6 2")
                  Dim before = IO.Directory.GetFiles(f.DIR_Reports)
                  Answers.Enqueue(DialogResult.Yes)
                  Try
@@ -46,16 +46,29 @@ Public Class ReportAndCalibrationTests
                  Dim after As New objPourReport
                  DOWNLOAD_PourList(after)
                  Assert.Empty(after.Shots.Concat(after.Cocktails))
+
+                 Using unit As New ScriptedUnit(New Dictionary(Of String, Byte()) From {{"@n", System.Text.Encoding.ASCII.GetBytes("BAR".PadRight(26))}, {">s", New Byte(10) {}}})
+                     f.COMport = unit.Port
+                     before = IO.Directory.GetFiles(f.DIR_Reports)
+                     Answers.Enqueue(DialogResult.Yes)
+                     Click(f, "TSMI_GetReport_Click")
+                     Assert.Equal(before, IO.Directory.GetFiles(f.DIR_Reports))
+                     Assert.Equal({"@n", ">s", "@t", "@t", "@t"}, unit.Heard)
+                     Assert.Equal("Serial Error. Check Cable", Messages.Last())
+                 End Using
              End Sub)
     End Sub
 
     <Fact>
     Public Sub CalibrateLiquidRecalculatesFromAPourAtTheUnit()
         OnUi(Sub()
+                 Click(StartProgram(), "CalibrateLiquid_Click")
+                 Assert.Equal("Serial Error, not in calibration mode", Messages.Last())
+
                  Dim f = ProgramWithSetup()
                  Click(f, "CalibrateLiquid_Click")
                  Dim cal = Minibar.My.MyProject.Forms.UF_CalibrationForm
-                 PourAtUnit("L 5 1")
+                 TypeAtUnit("L 5 1")
                  Dim until = Date.Now.AddSeconds(5)
                  Do While cal.L_Liquid.Text <> "5-Vodka" AndAlso Date.Now < until
                      Application.DoEvents()
@@ -65,8 +78,11 @@ Public Class ReportAndCalibrationTests
                  Click(cal, "CalcButt_Click")
                  Assert.Equal(1440, f.Liquid(5).PourTime(1))
                  Assert.Equal(1440, DOWNLOAD_LiquidItem(5).PourTime(1))
+                 cal.NUD_ActPour.Value = 0.5D
+                 Click(cal, "CalcButt_Click")
+                 Assert.Equal(65535, f.Liquid(5).PourTime(1))
                  Click(cal, "DoneButt_Click")
-                 PourAtUnit("L 5 1")
+                 TypeAtUnit("L 5 1")
                  Dim counted As New objPourReport
                  DOWNLOAD_PourList(counted)
                  Assert.Equal(1, counted.Shots.Single()(1))
@@ -77,19 +93,25 @@ Public Class ReportAndCalibrationTests
     Public Sub CalibrateCocktailPoursAnIngredientAndUploadsItsNewTime()
         OnUi(Sub()
                  Dim f = ProgramWithSetup()
-                 Dim requested As String = Nothing
+                 Dim requested As String = Nothing, emptyPoured As Boolean = True, zeroRecalc As Exception = Nothing
                  OnDialog = Sub(d)
                                 Dim cc = DirectCast(d, UF_CocktailCalibrationForm)
                                 cc.CB_ActiveCocktail.SelectedItem = "Screwdriver"
                                 cc.CB_ActivePS.Text = "2"
+                                Invoke(cc, "DGV_CocktailCalibration_CellContentClick", cc.DGV_CocktailCalibration, New DataGridViewCellEventArgs(6, 1))
+                                emptyPoured = cc.BUTT_ReCalc_Cocktail.Visible
                                 Invoke(cc, "DGV_CocktailCalibration_CellContentClick", cc.DGV_CocktailCalibration, New DataGridViewCellEventArgs(6, 0))
                                 requested = cc.TB_RequestedPour_Cocktail.Text
+                                cc.NUD_ActPour_Cocktail.Value = 0
+                                zeroRecalc = Record.Exception(Sub() Click(cc, "BUTT_ReCalc_Cocktail_Click"))
                                 cc.NUD_ActPour_Cocktail.Value = 50
                                 Click(cc, "BUTT_ReCalc_Cocktail_Click")
                                 SetCell(cc.DGV_CocktailCalibration, 2, 0, "1300")
                                 cc.Close()
                             End Sub
                  Click(f, "BUTT_Calibrate_Cocktail_Click")
+                 Assert.False(emptyPoured)
+                 Assert.Null(zeroRecalc)
                  Assert.Equal("59.1", requested)
                  Dim onUnit = DOWNLOAD_CocktailItem(6).Ingredient(1)
                  Assert.Equal({1891, 1300}, {onUnit.PourTime(2), onUnit.PourTime(1)})
