@@ -106,7 +106,7 @@ Public Class UF_Online_POS
             TF.SerialPort1.Open()
         End If
         ' Success rests only on SerialCheckSuccess.
-        If SerialCheckSuccess(350) Then
+        If SerialCheckSuccess(350) = 6 Then
             WriteSuccess = True
         End If
         If Not (WriteSuccess) Then
