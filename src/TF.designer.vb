@@ -1,3 +1,8 @@
+Option Infer Off
+Imports System
+Imports System.IO.Ports
+Imports System.Windows
+
 Partial Class TF
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Module _obdeLio_ReportFunctions
+Module ReportFunctions
 
     Const YES As Boolean = True
     Const NO As Boolean = False
