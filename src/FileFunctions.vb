@@ -88,10 +88,8 @@ Module FileFunctions
         Try
             ' Only files directly in the folder are copied; subfolders are not.
             Dim files() As String = IO.Directory.GetFiles(SourceDirectory)
-            Dim temp As String
 
             For i As Integer = 0 To UBound(files)
-                temp = files(i).Substring(files(i).LastIndexOf("\") + 1)
                 System.IO.File.Copy(files(i), DestinationDirectory & "\" & files(i).Substring(files(i).LastIndexOf("\") + 1))
             Next
         Catch ex As Exception

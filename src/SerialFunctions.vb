@@ -85,11 +85,11 @@ Module SerialFunctions
     End Function
 
     Friend Function Ser_WaitForBytes(ByVal bytes As Integer, ByVal ms_timeout As Integer) As Boolean
-        ' The sleep below uses NameAddress (10), so polling runs ms_timeout/10 + 1 times. For
-        ' example, 350 gives 36 polls, about 360 ms.
+        ' Polling sleeps 10 ms and runs ms_timeout/10 + 1 times. For example, 350 gives 36
+        ' polls, about 360 ms.
         Dim retry As Integer = ms_timeout / 10
         For i = 0 To retry
-            Threading.Thread.Sleep(NameAddress)
+            Threading.Thread.Sleep(10)
             If TF.SerialPort1.BytesToRead >= bytes Then Return True
         Next
         Return False
@@ -97,7 +97,7 @@ Module SerialFunctions
     Friend Function Ser_WaitForBytesW_CHK(ByVal bytes As Integer, ByVal ms_timeout As Integer) As Byte()
         Dim retry As Integer = ms_timeout / 10
         For i = 0 To retry
-            Threading.Thread.Sleep(NameAddress) 'wait at least 10 ms between retries
+            Threading.Thread.Sleep(10) 'wait at least 10 ms between retries
             ' The frame length includes the trailing checksum. A frame that fails the check has
             ' already been consumed, so polling continues for a fresh full frame until the
             ' timeout.

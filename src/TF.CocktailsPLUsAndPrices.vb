@@ -139,7 +139,7 @@ Partial Public Class TF
             'Get information from selected cell
             Dim ItemNum As Integer = CInt(.Item("DGV_Main_COCK_ItemNum", .CurrentRow.Index).Value)
 
-            Dim StrMsg As String = "This will remove item " & CStr(ItemNum) & "-" & Cocktail(ItemNum).Name & vbNewLine & vbNewLine & "Continue?"
+            Dim StrMsg As String = "This will remove item " & ItemNum & "-" & Cocktail(ItemNum).Name & vbNewLine & vbNewLine & "Continue?"
             Dim StrButtons As MessageBoxButtons = MessageBoxButtons.OKCancel
             Dim ButtRet As DialogResult = MessageBox.Show(StrMsg, "Remove Cocktail", StrButtons)
             If ButtRet = DialogResult.Cancel Then
@@ -314,7 +314,7 @@ Partial Public Class TF
             ' always matches the grid row after any single-cell edit.
             Cocktail(CKTItemNum).Ingredient(IngNum).LiquidNumber = FindLiquidByName(CStr(.Item("DGV_Ingredient_Amounts_Name", ItemRow).Value))
             For j As Integer = 1 To 4
-                Cocktail(CKTItemNum).Ingredient(IngNum).PourAmount(j) = CDec(.Item("DGV_Ingredient_Amounts_PS" & CStr(j), ItemRow).Value)
+                Cocktail(CKTItemNum).Ingredient(IngNum).PourAmount(j) = CDec(.Item("DGV_Ingredient_Amounts_PS" & j, ItemRow).Value)
             Next
 
             'Update DGV_Ingredient_Time to match with DGV_Ingredient_Amounts
@@ -366,7 +366,7 @@ Partial Public Class TF
             For j As Integer = 1 To 4
                 ' Converting through Decimal lets text such as "1500.0" parse. CInt then rounds
                 ' half to even, so "250.5" gives 250 and "251.5" gives 252.
-                Cocktail(CKTItemNum).Ingredient(IngNum).PourTime(j) = CInt(CDec(.Item(PSHeader & CStr(j), ItemRow).Value))
+                Cocktail(CKTItemNum).Ingredient(IngNum).PourTime(j) = CInt(CDec(.Item(PSHeader & j, ItemRow).Value))
             Next
 
             'Try to download data to dispenser
@@ -449,10 +449,10 @@ Partial Public Class TF
                 For i As Integer = 1 To 4
                     ' Row 0 holds PLUs and row 1 holds retail prices. All four pour sizes are
                     ' rewritten on any change.
-                    Cocktail(CKTItemNum).PLU(i) = CInt(.Item("DGV_Cocktail_Properties_PS" & CStr(i), 0).Value)
+                    Cocktail(CKTItemNum).PLU(i) = CInt(.Item("DGV_Cocktail_Properties_PS" & i, 0).Value)
                     ' A blank or non-numeric cell makes CInt or CDec throw. Control then goes to
                     ' the Catch below and reports a non-serial error without uploading.
-                    Cocktail(CKTItemNum)(i) = CDec(.Item("DGV_Cocktail_Properties_PS" & CStr(i), 1).Value)
+                    Cocktail(CKTItemNum)(i) = CDec(.Item("DGV_Cocktail_Properties_PS" & i, 1).Value)
                 Next
             End With
 
@@ -521,7 +521,7 @@ Partial Public Class TF
                     NewR.Cells(2).Value = "LIQ"
                     For j As Integer = 1 To 4
                         ' Cells 3 to 6 hold pour sizes 1 to 4, so j = 1 goes to cell 3.
-                        NewR.Cells(CInt(2 + j)).Value = .PLU(j)
+                        NewR.Cells(2 + j).Value = .PLU(j)
                     Next
 
                     'Add row to grid
@@ -544,7 +544,7 @@ Partial Public Class TF
                     NewR.Cells(1).Value = .Name
                     NewR.Cells(2).Value = "CKT"
                     For j As Integer = 1 To 4
-                        NewR.Cells(CInt(2 + j)).Value = .PLU(j)
+                        NewR.Cells(2 + j).Value = .PLU(j)
                     Next
 
                     'Add row to grid
@@ -647,7 +647,7 @@ Partial Public Class TF
                     NewR.Cells(1).Value = .Name
                     NewR.Cells(2).Value = "LIQ"
                     For j As Integer = 1 To 4
-                        NewR.Cells(CInt(2 + j)).Value = Liquid(i)(j)
+                        NewR.Cells(2 + j).Value = Liquid(i)(j)
                     Next
                     ' Cell 7 is cost per litre, which only liquids carry.
                     NewR.Cells(7).Value = Liquid(i).CostPerL
@@ -673,7 +673,7 @@ Partial Public Class TF
                     NewR.Cells(1).Value = .Name
                     NewR.Cells(2).Value = "CKT"
                     For j As Integer = 1 To 4
-                        NewR.Cells(CInt(2 + j)).Value = Cocktail(i)(j)
+                        NewR.Cells(2 + j).Value = Cocktail(i)(j)
                     Next
                     ' Cocktails have no cost per litre, so the cell is blanked, greyed and locked.
                     NewR.Cells(7).Value = ""
@@ -692,7 +692,6 @@ Partial Public Class TF
 
     Private Sub DGV_Items_CostRetail_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles DGV_Items_CostRetail.CellValidating
         Dim C As DataGridViewCell
-        Dim IntEntry As Integer
         Try
             C = DGV_Items_CostRetail.Item(e.ColumnIndex, e.RowIndex) 'this selects the cell
 
@@ -700,10 +699,9 @@ Partial Public Class TF
             ' Columns 0 and 1 hold the number and name and are not checked as numbers.
             If C.IsInEditMode AndAlso e.ColumnIndex > 1 Then
                 Dim entry As String = CStr(e.FormattedValue)                    'Textbox content
-                Dim convEntry As Decimal = IntEntry                             'Check for numeric
-                Dim TF As Boolean = Decimal.TryParse(entry, convEntry)          'Check for numeric
-                IntEntry = CInt(convEntry)
-                If Not TF Then
+                Dim convEntry As Decimal
+                Dim IsNumber As Boolean = Decimal.TryParse(entry, convEntry)    'Check for numeric
+                If Not IsNumber Then
                     ' e.Cancel keeps the editor open on the bad text, so the grid value stays as
                     ' it was.
                     e.Cancel = True                                             'Cancel action, restore previous value

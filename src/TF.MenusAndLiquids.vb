@@ -600,7 +600,6 @@ Partial Public Class TF
                     End If
                     ' C2 shows the cost as currency with two decimals.
                     DGV_Main_LIQ.Item(3, (.CurrentCell.RowIndex)).Style.Format = "C2"
-                    Dim temps As String = DGV_Main_LIQ.Item(3, (.CurrentCell.RowIndex)).Value.ToString
                     Liquid(itemnum).CostPerL = .CurrentCell.Value
                 Case Else
             End Select
