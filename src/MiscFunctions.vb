@@ -11,7 +11,7 @@ Module MiscFunctions
 #Region "Finding functions"
     Public Function FindUnusedLiquid() As Integer
         ' Slots are numbered from 1; -1 means every slot is in use.
-        For i As Integer = 1 To 16
+        For i As Integer = 1 To TF.MAX_LIQUIDS
             If Not TF.Liquid(i).Used Then Return i
         Next
 
@@ -19,7 +19,7 @@ Module MiscFunctions
     End Function
 
     Public Function FindUnusedCocktail() As Integer
-        For i As Integer = 1 To 48
+        For i As Integer = 1 To TF.MAX_COCKTAILS
             If Not TF.Cocktail(i).Used Then Return i
         Next
 
@@ -29,7 +29,7 @@ Module MiscFunctions
     Public Function FindLiquidByName(ByVal name As String) As Integer
         ' This search starts at slot 0, unlike the unused-slot search. The first matching slot
         ' wins when names repeat.
-        For i As Integer = 0 To 16
+        For i As Integer = 0 To TF.MAX_LIQUIDS
             If TF.Liquid(i).Name = name Then Return i
         Next
 
@@ -38,7 +38,7 @@ Module MiscFunctions
     End Function
 
     Public Function FindCocktailByName(ByVal name As String) As Integer
-        For i As Integer = 1 To 48
+        For i As Integer = 1 To TF.MAX_COCKTAILS
             If TF.Cocktail(i).Name = name Then Return i
         Next
         Return -1
@@ -101,11 +101,11 @@ Module MiscFunctions
 
         ' Unused cocktails are skipped. A cocktail is listed once even if several of its six
         ' ingredients use the liquid.
-        For i As Integer = 1 To 48
+        For i As Integer = 1 To TF.MAX_COCKTAILS
             Dim c As objCocktail = TF.Cocktail(i)
             Dim l_used As Boolean = False
             If Not c.Used Then Continue For
-            For j As Integer = 1 To 6
+            For j As Integer = 1 To TF.MAX_INGREDIENTS
                 If c.Ingredient(j).LiquidNumber = removed_liquidnum Then l_used = True
             Next
             If l_used Then conflict.Add(i)

@@ -16,7 +16,7 @@ Public Class objPourReport
             Dim singStorageCount As objPourCount
             ' The list position equals the liquid number, 0 to 16, so PourList(n) below finds
             ' liquid n. A number outside that range throws.
-            For Loop1 = 0 To 16
+            For Loop1 = 0 To TF.MAX_LIQUIDS
                 singStorageCount = New objPourCount
                 singStorageCount.Number = Loop1
                 singStorageCount.Name = TF.Liquid(Loop1).Name
@@ -34,7 +34,7 @@ Public Class objPourReport
                 ' Each cocktail has four piece counts and six ingredient slots. For example, a
                 ' count of 2 for a piece poured at 1.5 adds 3 to that liquid.
                 For Piece = 1 To 4
-                    For EachIngredient = 1 To 6
+                    For EachIngredient = 1 To TF.MAX_INGREDIENTS
                         singIngredient = TF.Cocktail(drink.Number).Ingredient(EachIngredient)
                         ' Liquid number 0 never receives cocktail amounts.
                         If Not (singIngredient.LiquidNumber = 0) Then

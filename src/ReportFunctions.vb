@@ -176,7 +176,7 @@ Module ReportFunctions
                 outstring = outstring & Format(.amount_actual, "0.0") & vbTab
                 ' Ounces become 750 ml bottles at 29.5735 ml per ounce. For example, 25.4 oz is
                 ' about 751 ml, which prints as 1.00 bottles.
-                outstring = outstring & Format(.Amount_Actual * 29.5735D / 750, "0.00") 'formatting
+                outstring = outstring & Format(.Amount_Actual * TF.mlPerOz / 750, "0.00") 'formatting
                 InventoryReportStrings.Add(outstring)
             End With
         Next

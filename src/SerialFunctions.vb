@@ -73,7 +73,7 @@ Module SerialFunctions
                 'to clear any incorrect characters sitting in the buffer
                 If .BytesToRead > 0 Then
                     .ReadExisting()
-                    Threading.Thread.Sleep(20)
+                    Threading.Thread.Sleep(TF.SerDelay)
                 End If
             Catch
                 TF.SerialError.SerError = True
@@ -182,7 +182,7 @@ Module SerialFunctions
 
         ' Each port is tried 3 times before moving on. Nothing is returned if no port answers.
         For Each port In ArrayOfPorts
-            For i = 1 To 3
+            For i = 1 To RetryMax
                 If ReadySerialPort(port) Then
                     TF.SerialPort1.Write(">V")
                     If Ser_WaitForBytes(13, 350) Then
@@ -208,7 +208,7 @@ Module SerialFunctions
         If ReadySerialPort(COMport) Then
             For i = 1 To RetryMax
                 sp.ReadExisting()
-                Threading.Thread.Sleep(20)
+                Threading.Thread.Sleep(TF.SerDelay)
                 sp.Write(">s")
                 Try
                     ' 11 bytes are 10 data bytes plus the checksum, returned as 20 hex digits. For
@@ -428,7 +428,7 @@ Module SerialFunctions
         If ReadySerialPort(COMport) Then
             For i As Integer = 1 To RetryMax
                 sp.ReadExisting()
-                Threading.Thread.Sleep(20)
+                Threading.Thread.Sleep(TF.SerDelay)
                 sp.Write("@z")
                 Try
                     If Ser_WaitForBytes(1, 250) Then
@@ -470,7 +470,7 @@ Module SerialFunctions
 
     Friend Function ClearMemory(Optional ByVal COMport As String = Nothing) As Boolean
         If ReadySerialPort(COMport) Then
-            For i As Integer = 1 To 3
+            For i As Integer = 1 To RetryMax
                 ' Clearing gets a longer 500 ms wait for its reply and is tried 3 times.
                 TF.SerialPort1.Write("@T")
                 If SerialCheckSuccess(500) = 6 Then Return True
@@ -483,9 +483,9 @@ Module SerialFunctions
         Dim sp As IO.Ports.SerialPort = TF.SerialPort1
 
         ReadySerialPort(COMport)
-        For i As Integer = 1 To 3
+        For i As Integer = 1 To RetryMax
             sp.ReadExisting()
-            Threading.Thread.Sleep(20)
+            Threading.Thread.Sleep(TF.SerDelay)
             sp.Write("@n")
             For x As Integer = 1 To 4
                 ' Waits for 26 bytes but keeps only the first 25 characters. Trim means a name
@@ -542,7 +542,7 @@ Module SerialFunctions
         If ReadySerialPort(COMport) Then
             For i = 1 To RetryMax
                 TF.SerialPort1.ReadExisting()
-                Threading.Thread.Sleep(20)
+                Threading.Thread.Sleep(TF.SerDelay)
                 TF.SerialPort1.Write("@l" & Chr(num))
                 Try
                     Dim bytarr() As Byte = Ser_WaitForBytesW_CHK(EXTM_LIQUID_ITEMS_Length + 1, 250)
@@ -555,9 +555,9 @@ Module SerialFunctions
                         .Used = True
                         .Number = num
 
-                        .Name = FileFunctions.RemoveNonStringChars(System.Text.Encoding.ASCII.GetString(bytarr).Substring(0, 24).Trim)
+                        .Name = FileFunctions.RemoveNonStringChars(System.Text.Encoding.ASCII.GetString(bytarr).Substring(0, NameLength).Trim)
 
-                        Dim pcount As Integer = 24
+                        Dim pcount As Integer = NameLength
                         ' Fields are little-endian 16-bit pairs. Name is 0-23 (local NameLength is
                         ' 24), cost per L is 24-25 scaled by 100, device is 26, then four pour
                         ' sizes of 8 bytes (PLU, price/100, amount/296, time) up to 58. For
@@ -571,7 +571,7 @@ Module SerialFunctions
                             pcount += 2
                             LIQ(i2) = (CInt(bytarr(pcount)) + 256 * bytarr(pcount + 1)) / 100
                             pcount += 2
-                            .PourAmount(i2) = (CInt(bytarr(pcount)) + 256 * bytarr(pcount + 1)) / 296
+                            .PourAmount(i2) = (CInt(bytarr(pcount)) + 256 * bytarr(pcount + 1)) / TF.OunceCal
                             pcount += 2
                             .PourTime(i2) = CInt(bytarr(pcount)) + 256 * bytarr(pcount + 1)
                             pcount += 2
@@ -617,8 +617,8 @@ Module SerialFunctions
                     posarr(pcount) = (LIQ(i) * 100) Mod 256
                     posarr(pcount + 1) = (LIQ(i) * 100) \ 256
                     pcount += 2
-                    posarr(pcount) = (LIQ.PourAmount(i) * 296) Mod 256
-                    posarr(pcount + 1) = (LIQ.PourAmount(i) * 296) \ 256
+                    posarr(pcount) = (LIQ.PourAmount(i) * TF.OunceCal) Mod 256
+                    posarr(pcount + 1) = (LIQ.PourAmount(i) * TF.OunceCal) \ 256
                     pcount += 2
                     posarr(pcount) = LIQ.PourTime(i) Mod 256
                     posarr(pcount + 1) = LIQ.PourTime(i) \ 256
@@ -653,7 +653,7 @@ Module SerialFunctions
         If ReadySerialPort(COMport) Then
             For i = 1 To RetryMax
                 TF.SerialPort1.ReadExisting()
-                Threading.Thread.Sleep(20)
+                Threading.Thread.Sleep(TF.SerDelay)
                 TF.SerialPort1.Write("@k" & Chr(num))
                 Try
                     Dim bytarr() As Byte = Ser_WaitForBytesW_CHK(EXTM_COCKTAIL_ITEMS_Length + 1, 250)
@@ -673,10 +673,10 @@ Module SerialFunctions
                         ' for each of the 6 ingredients). That ends at byte 142 of the 150.
                         Dim pcount As Integer = NameLength
 
-                        For i2 As Integer = 1 To 6 'get the liquid number of the ingredients
+                        For i2 As Integer = 1 To TF.MAX_INGREDIENTS 'get the liquid number of the ingredients
                             ' Liquid numbers above 16 are read as 0, so only 0..16 reach the
                             ' ingredient.
-                            If bytarr(pcount) > 16 Then bytarr(pcount) = 0
+                            If bytarr(pcount) > TF.MAX_LIQUIDS Then bytarr(pcount) = 0
                             .Ingredient(i2).LiquidNumber = bytarr(pcount)
                             pcount += 1
                         Next
@@ -685,8 +685,8 @@ Module SerialFunctions
                             pcount += 2
                             COCK(i3) = (CInt(bytarr(pcount)) + 256 * bytarr(pcount + 1)) / 100
                             pcount += 2
-                            For i4 As Integer = 1 To 6  ' then get the amound of each for each pstime
-                                .Ingredient(i4).PourAmount(i3) = (CInt(bytarr(pcount)) + 256 * bytarr(pcount + 1)) / 296
+                            For i4 As Integer = 1 To TF.MAX_INGREDIENTS  ' then get the amound of each for each pstime
+                                .Ingredient(i4).PourAmount(i3) = (CInt(bytarr(pcount)) + 256 * bytarr(pcount + 1)) / TF.OunceCal
                                 pcount += 2
                                 .Ingredient(i4).PourTime(i3) = CInt(bytarr(pcount)) + 256 * bytarr(pcount + 1)
                                 pcount += 2
@@ -727,7 +727,7 @@ Module SerialFunctions
                     ' The name occupies 3..27 (NameLength 25). A longer name runs into the
                     ' ingredient numbers.
                     pcount = 3 + NameLength
-                    For i As Integer = 1 To 6
+                    For i As Integer = 1 To TF.MAX_INGREDIENTS
                         posarr(pcount) = .Ingredient(i).LiquidNumber
                         pcount += 1
                     Next
@@ -738,9 +738,9 @@ Module SerialFunctions
                         posarr(pcount) = ((COCK(i3) * 100) Mod 256)
                         posarr(pcount + 1) = (COCK(i3) * 100) \ 256
                         pcount += 2
-                        For i4 As Integer = 1 To 6
-                            posarr(pcount) = (.Ingredient(i4).PourAmount(i3) * 296) Mod 256
-                            posarr(pcount + 1) = (.Ingredient(i4).PourAmount(i3) * 296) \ 256
+                        For i4 As Integer = 1 To TF.MAX_INGREDIENTS
+                            posarr(pcount) = (.Ingredient(i4).PourAmount(i3) * TF.OunceCal) Mod 256
+                            posarr(pcount + 1) = (.Ingredient(i4).PourAmount(i3) * TF.OunceCal) \ 256
                             pcount += 2
                             posarr(pcount) = .Ingredient(i4).PourTime(i3) Mod 256
                             posarr(pcount + 1) = .Ingredient(i4).PourTime(i3) \ 256
@@ -834,7 +834,7 @@ Module SerialFunctions
                 End If
             End If
 
-            Threading.Thread.Sleep(20)
+            Threading.Thread.Sleep(TF.SerSendPause)
 
             ' This reply has no checksum. If 128 bytes do not arrive within the wait, BT is
             ' returned unfilled and SerError is set.
@@ -871,7 +871,7 @@ Module SerialFunctions
 
         If ReadySerialPort(COMport) Then
 
-            For i As Integer = 1 To 3
+            For i As Integer = 1 To RetryMax
                 TF.SerialPort1.Write("@t")
                 Try
                     ' 513 bytes are 512 data bytes plus the checksum: 16 liquids times 4 counts
@@ -879,10 +879,10 @@ Module SerialFunctions
                     Dim arr() As Byte = Ser_WaitForBytesW_CHK(513, 350)
                     Dim bytecount As Integer = 0
 
-                    For i2 As Integer = 1 To 16
+                    For i2 As Integer = 1 To TF.MAX_LIQUIDS
                         Dim PC As New objPourCount
                         PC.Number = i2
-                        PC.Type = 0
+                        PC.Type = TF.TYPE_LIQUID
                         ' Names, prices and pour amounts come from TF.Liquid and TF.Cocktail, so
                         ' those must already be loaded for the totals to match the unit.
                         PC.Name = TF.Liquid(i2).Name
@@ -899,10 +899,10 @@ Module SerialFunctions
                         If NonZeroCount Then pr.Shots.Add(PC)
                     Next
 
-                    For i2 As Integer = 1 To 48
+                    For i2 As Integer = 1 To TF.MAX_COCKTAILS
                         Dim PC As New objPourCount
                         PC.Number = i2
-                        PC.Type = 1
+                        PC.Type = TF.TYPE_COCKTAIL
                         PC.Name = TF.Cocktail(i2).Name
                         Dim NonZeroCount As Boolean = False
                         For i3 As Integer = 1 To 4

@@ -237,7 +237,7 @@ Partial Public Class TF
     End Sub
 
     Private Sub AutoSetPLUsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AutoSetPLUsToolStripMenuItem.Click
-        For I = 1 To 16
+        For I = 1 To MAX_LIQUIDS
             For S = 1 To 4
                 If S = 1 Then
                     Liquid(I).PLU(S) = I
@@ -385,7 +385,7 @@ Partial Public Class TF
                     DGV_Cocktail_Properties.Rows.Add(RowRetail)
 
                     'FIRST, we create the rows for the pour amounts
-                    For I = 1 To 6
+                    For I = 1 To MAX_INGREDIENTS
                         Dim Row As New DataGridViewRow
                         Row.CreateCells(DGV_Ingredient_Amounts)
                         Row.Cells(0).Value = I
@@ -398,7 +398,7 @@ Partial Public Class TF
                         DGV_Ingredient_Amounts.Rows.Add(Row)
                     Next
 
-                    For I = 1 To 6
+                    For I = 1 To MAX_INGREDIENTS
                         Dim Row As New DataGridViewRow
                         Row.CreateCells(DGV_Ingredient_Time)
                         Row.Cells(0).Value = I

@@ -506,7 +506,7 @@ Partial Public Class TF
         DGV_Items_PLU.Rows.Clear()
 
         ' Liquid slots are fixed at 1 to 16 and index 0 is never read.
-        For i As Integer = 1 To 16
+        For i As Integer = 1 To MAX_LIQUIDS
             With Liquid(i)
                 If Not .Used Then
                     'Skip blank items
@@ -634,7 +634,7 @@ Partial Public Class TF
         'Clear Last Table
         DGV_Items_CostRetail.Rows.Clear()
 
-        For i As Integer = 1 To 16
+        For i As Integer = 1 To MAX_LIQUIDS
             With Liquid(i)
                 If Not .Used Then
                     'Skip blank items

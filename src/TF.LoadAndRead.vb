@@ -12,7 +12,7 @@ Partial Public Class TF
 
 	Private Sub TF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-		Text = "Minibar Config 2.20.3"
+		Text = "Minibar Config " & SoftwareVersion
 
 		' The flag stays True until after Show. RebuildIngredientBoxes and RefreshUI restore
 		' whatever value they find, so they leave it True.
@@ -98,7 +98,7 @@ Partial Public Class TF
 		Liquid.Clear()
 		' There are 17 objects, 0 to 16. Downloads and the ingredient list only use 1 to 16, so
 		' list index equals liquid number.
-		For i = 0 To 16
+		For i = 0 To MAX_LIQUIDS
 			Dim NewLiq = New objLiquid
 			NewLiq.Initialize(i)
 			Liquid.Add(NewLiq)
@@ -180,7 +180,7 @@ Partial Public Class TF
 				DGV_Ingredient_Amounts.Item("DGV_Ingredient_Amounts_Name", r).Value = "**NONE**"
 			Next
 		End If
-		For i = 1 To 16
+		For i = 1 To MAX_LIQUIDS
 			If Liquid.Item(i).Used = True Then
 				IngredientComboBox.Items.Add(Liquid.Item(i).Name)
 			End If
@@ -229,7 +229,7 @@ Partial Public Class TF
 			'download liquids
 			Dim NewButtonTable As objButtonTable
 
-			For x = 1 To 16
+			For x = 1 To MAX_LIQUIDS
 				Liquid.Item(x) = DOWNLOAD_LiquidItem(x, Nothing)
 				If SerialError.SerError = True Then Throw New Exception()
 				TSPB_Increment_Trick()

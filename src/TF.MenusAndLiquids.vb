@@ -240,7 +240,7 @@ Partial Public Class TF
                 TSPB_Increment_Trick()
 
                 ' Liquid slots are numbered 1 to 16. Index 0 is not sent.
-                For i = 1 To 16
+                For i = 1 To MAX_LIQUIDS
                     DCUPLOAD_LiquidItem(Liquid(i), Nothing)
                     TSPB_Increment_Trick()
                 Next
@@ -385,7 +385,7 @@ Partial Public Class TF
     Private Sub About7BraToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles About7BraToolStripMenuItem.Click
         Dim builder As String = ""
         builder = "MiniBar Config" & vbNewLine
-        builder = builder & "Software Version: 2.20.3" & vbNewLine & vbNewLine
+        builder = builder & "Software Version: " & SoftwareVersion & vbNewLine & vbNewLine
         builder = builder & "Zenrebex-Beverage Management Systems" & vbNewLine
         builder = builder & "(555) 010-0199" & vbNewLine
         builder = builder & "100 Example Road Suite A" & vbNewLine
@@ -429,7 +429,7 @@ Partial Public Class TF
         DisableEvents = True
 
         DGV_Main_LIQ.Rows.Clear()
-        For i = 1 To 16
+        For i = 1 To MAX_LIQUIDS
             Dim ThisLiq As objLiquid = Liquid(i)
             ' Only slots marked Used get a row, so row index and liquid number differ.
             If ThisLiq.Used = False Then Continue For
@@ -503,7 +503,7 @@ Partial Public Class TF
 
                     For Each conf As Integer In conflictlist
                         Dim cock As objCocktail = Cocktail(conf)
-                        For i As Integer = 1 To 6
+                        For i As Integer = 1 To MAX_INGREDIENTS
                             ' Ingredient slots are 1 to 6. Liquid number 0 leaves the slot with no
                             ' liquid.
                             If cock.Ingredient(i).LiquidNumber = itemnum Then cock.Ingredient(i).LiquidNumber = 0

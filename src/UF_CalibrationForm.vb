@@ -97,7 +97,7 @@ Public Class UF_CalibrationForm
             NUD_PourTime.Value = tempread(2) + tempread(3) * 256
             TB_RequestedPour.Text = FormatNumber((tempread(4) + tempread(5) * 256) / 10, 1)
             ' Stored in US fluid ounces, at 29.5735 ml per ounce, so 30.0 ml becomes about 1.01.
-            TF.Liquid(LiqNum).PourAmount(PS) = TB_RequestedPour.Text / 29.5735
+            TF.Liquid(LiqNum).PourAmount(PS) = TB_RequestedPour.Text / TF.mlPerOz
             NUD_ActPour.Text = TB_RequestedPour.Text
             ' Drops extra bytes so the next read starts on a fresh packet.
             TF.SerialPort1.ReadExisting()

@@ -16,7 +16,7 @@ Public Class UF_CocktailCalibrationForm
     Private Sub UF_CocktailCalibrationForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PourInstrumentsVisible(False)
         CB_ActiveCocktail.Items.Clear()
-        For CocktailIndex As Integer = 1 To 48
+        For CocktailIndex As Integer = 1 To TF.MAX_COCKTAILS
             If TF.Cocktail(CocktailIndex).Used Then CB_ActiveCocktail.Items.Add(TF.Cocktail(CocktailIndex).Name)
         Next
         CB_ActiveCocktail.Sorted = True
@@ -45,7 +45,7 @@ Public Class UF_CocktailCalibrationForm
 
         tempCocktail = TF.Cocktail(CurrentCockNum)
         ' All six ingredient slots are always listed, used or not.
-        For iIndex As Integer = 1 To 6  'for each ingredient in the cocktail
+        For iIndex As Integer = 1 To TF.MAX_INGREDIENTS  'for each ingredient in the cocktail
             tempRow = New DataGridViewRow
             tempRow.CreateCells(DGV_CocktailCalibration)
             tempRow.Cells(0).Value = iIndex 'ingredient number
@@ -78,11 +78,11 @@ Public Class UF_CocktailCalibrationForm
                                                 "-PS" & CB_ActivePS.Text
                     ' Pour amounts are stored in ounces; 29.5735 ml per fluid ounce, so 1.5 oz
                     ' shows as 44.4 ml.
-                    TB_RequestedPour_Cocktail.Text = Format(tempIngredient.PourAmount((CInt(CB_ActivePS.Text))) * 29.5735D, "0.0") 'display the rec. pour in ml
+                    TB_RequestedPour_Cocktail.Text = Format(tempIngredient.PourAmount((CInt(CB_ActivePS.Text))) * TF.mlPerOz, "0.0") 'display the rec. pour in ml
                     ' Prefilling with the requested amount keeps the ratio near 1 if the user
                     ' recalculates without editing. Above 999 ml (about 33.8 oz) the NumericUpDown
                     ' throws.
-                    NUD_ActPour_Cocktail.Value = tempIngredient.PourAmount(CInt(CB_ActivePS.Text)) * CDec(29.5735)  'measured in ounces and entered in ml
+                    NUD_ActPour_Cocktail.Value = tempIngredient.PourAmount(CInt(CB_ActivePS.Text)) * TF.mlPerOz  'measured in ounces and entered in ml
 
                 End If
                 tempIngredient = Nothing

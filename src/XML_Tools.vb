@@ -42,7 +42,7 @@ Module XML_Tools
         xWrite.WriteComment("Amounts in ounces unless otherwise indicated")
 
         xWrite.WriteStartElement("unitsetup")
-        xWrite.WriteAttributeString("softwareversion", "2.20.3")
+        xWrite.WriteAttributeString("softwareversion", TF.SoftwareVersion)
         ' DateTime is turned into a string by implicit conversion, so the format follows the
         ' machine's current culture.
         xWrite.WriteElementString("datetime", System.DateTime.Now)
@@ -59,7 +59,7 @@ Module XML_Tools
         xWrite.WriteComment("Zenrebex Button Table File")
 
         xWrite.WriteStartElement("unitsetup")
-        xWrite.WriteAttributeString("softwareversion", "2.20.3")
+        xWrite.WriteAttributeString("softwareversion", TF.SoftwareVersion)
         xWrite.WriteElementString("datetime", System.DateTime.Now)
 
         xWrite.WriteStartElement("unittype")
@@ -86,7 +86,7 @@ Module XML_Tools
 
         ' Only used entries are written. Liquids run 1 to 16, cocktails 1 to 48, and each has pour
         ' sizes 1 to 4.
-        For liq As Integer = 1 To 16
+        For liq As Integer = 1 To TF.MAX_LIQUIDS
             li = TF.Liquid(liq)
             If li.Used = False Then Continue For
 
@@ -115,7 +115,7 @@ Module XML_Tools
 
         Next liq
 
-        For cock As Integer = 1 To 48
+        For cock As Integer = 1 To TF.MAX_COCKTAILS
             co = TF.Cocktail(cock)
             If co.Used = False Then Continue For
 
@@ -135,7 +135,7 @@ Module XML_Tools
                 ' Ingredients are repeated under every pour size with that size's time and amount,
                 ' and slots with liquid number 0 are skipped. Example: 2 ingredients over 4 sizes
                 ' give 8 ingredient elements.
-                For ing As Integer = 1 To 6
+                For ing As Integer = 1 To TF.MAX_INGREDIENTS
                     If co.Ingredient(ing).LiquidNumber = 0 Then Continue For
                     xWrite.WriteStartElement("ingredient")
                     xWrite.WriteElementString("number", ing)
