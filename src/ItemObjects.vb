@@ -173,9 +173,6 @@ Public Class objIngredient
         End Set
     End Property
 
-    ''' <summary>
-    ''' The pour time of pour size ps; PourSize and the default property are the same value.
-    ''' </summary>
     Public Property PourTime(ByVal ps As Integer) As Integer
         Get
             Return _PourTime(ps)
@@ -185,23 +182,6 @@ Public Class objIngredient
         End Set
     End Property
 
-    Public Property PourSize(ByVal ps As Integer) As Integer
-        Get
-            Return PourTime(ps)
-        End Get
-        Set(ByVal value As Integer)
-            PourTime(ps) = value
-        End Set
-    End Property
-
-    Default Public Property Item(ByVal ps As Integer) As Integer
-        Get
-            Return PourTime(ps)
-        End Get
-        Set(ByVal value As Integer)
-            PourTime(ps) = value
-        End Set
-    End Property
 End Class
 
 ''' <summary>

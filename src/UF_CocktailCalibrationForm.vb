@@ -52,7 +52,7 @@ Public Class UF_CocktailCalibrationForm
             tempRow.Cells(1).Value = tempCocktail.Ingredient(iIndex).Name 'ingredient name
             For psIndex As Integer = 1 To 4
                 ' PS1..PS4 go to columns 2..5 in the designer's column order.
-                tempRow.Cells(1 + psIndex).Value = (tempCocktail.Ingredient(iIndex)(psIndex)) 'pour size time
+                tempRow.Cells(1 + psIndex).Value = tempCocktail.Ingredient(iIndex).PourTime(psIndex) 'pour size time
             Next
             tempRow.Cells(6).Value = "POUR"
             DGV_CocktailCalibration.Rows.Add(tempRow)
@@ -71,7 +71,7 @@ Public Class UF_CocktailCalibrationForm
                 tempIngredient = TF.Cocktail(CurrentCockNum).Ingredient(CurrentIngNum)
                 ' CB_ActivePS text must convert to 1..4. On a failed pour the entry fields stay
                 ' hidden, so Re-Calc cannot be used.
-                If Not SERIAL_PourLiquid(tempIngredient.LiquidNumber, tempIngredient.PourSize(CInt(CB_ActivePS.Text))) Then 'this command shouldn't fail
+                If Not SERIAL_PourLiquid(tempIngredient.LiquidNumber, tempIngredient.PourTime(CInt(CB_ActivePS.Text))) Then 'this command shouldn't fail
                 Else 'it succeeded, now fill out the important pour fields
                     PourInstrumentsVisible(True)
                     L_IngredientAndPS_Cocktail.Text = "POURED: " & TF.Cocktail(CurrentCockNum).Ingredient(CurrentIngNum).Name & _
@@ -99,7 +99,7 @@ Public Class UF_CocktailCalibrationForm
         tempIngredient = TF.Cocktail(CurrentCockNum).Ingredient(CurrentIngNum)
         ' New time = old time × requested ÷ measured, e.g. 2000 ms with 44.4 ml requested and 37.0
         ' ml measured gives 2400 ms. The requested value is the rounded "0.0" text.
-        tempIngredient.PourSize(CInt(CB_ActivePS.Text)) = CInt(tempIngredient.PourSize(CInt(CB_ActivePS.Text)) * (CDbl(TB_RequestedPour_Cocktail.Text) / CDbl(NUD_ActPour_Cocktail.Value)))
+        tempIngredient.PourTime(CInt(CB_ActivePS.Text)) = CInt(tempIngredient.PourTime(CInt(CB_ActivePS.Text)) * (CDbl(TB_RequestedPour_Cocktail.Text) / CDbl(NUD_ActPour_Cocktail.Value)))
         PourInstrumentsVisible(False)
         ' Refills the grid so the recalculated time is shown.
         CB_ActiveCocktail_SelectedIndexChanged(Nothing, Nothing)
@@ -131,10 +131,10 @@ Public Class UF_CocktailCalibrationForm
 
         With DGV_CocktailCalibration
             'one of the cells was just changed, so update the relevant value
-            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourSize(1) = CInt(.Item("DGV_CocktailCalibration_Time_PS1", e.RowIndex).Value)
-            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourSize(2) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS2", e.RowIndex).Value)
-            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourSize(3) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS3", e.RowIndex).Value)
-            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourSize(4) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS4", e.RowIndex).Value)
+            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourTime(1) = CInt(.Item("DGV_CocktailCalibration_Time_PS1", e.RowIndex).Value)
+            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourTime(2) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS2", e.RowIndex).Value)
+            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourTime(3) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS3", e.RowIndex).Value)
+            TF.Cocktail(CurrentCockNum).Ingredient(CInt(.Item("DGV_CocktailCalibration_Num", e.RowIndex).Value)).PourTime(4) = CInt(DGV_CocktailCalibration.Item("DGV_CocktailCalibration_Time_PS4", e.RowIndex).Value)
         End With
 
         UPLOAD_CocktailItem(TF.Cocktail(CurrentCockNum), Nothing)  'send the newly edited cocktail to the minibar
