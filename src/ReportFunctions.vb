@@ -47,7 +47,7 @@ Module ReportFunctions
                 For k = 1 To 4
                     ' Only positive counts mark a row as poured. A row whose counts are all zero
                     ' or negative gets no line, and its counts are left out of the column totals.
-                    If .item(k) > 0 Then
+                    If .Item(k) > 0 Then
                         foundnonzero = YES
                         Exit For
                     End If
@@ -111,7 +111,7 @@ Module ReportFunctions
             With PourReport.Cocktails.Item(i)
                 Dim foundnonzero As Boolean = NO
                 For k = 1 To 4
-                    If .item(k) > 0 Then
+                    If .Item(k) > 0 Then
                         foundnonzero = YES
                         Exit For
                     End If
@@ -167,13 +167,13 @@ Module ReportFunctions
             With i
                 ' Every inventory row goes into the total, including rows with zero volume.
                 TotalInventoryUsage.Amount_Actual += i.Amount_Actual
-                If .number = 0 Then
+                If .Number = 0 Then
                     outstring = "M" & vbTab
                 Else
                     outstring = .Number & vbTab
                 End If
                 outstring = outstring & .Name & vbTab
-                outstring = outstring & Format(.amount_actual, "0.0") & vbTab
+                outstring = outstring & Format(.Amount_Actual, "0.0") & vbTab
                 ' Ounces become 750 ml bottles at 29.5735 ml per ounce. For example, 25.4 oz is
                 ' about 751 ml, which prints as 1.00 bottles.
                 outstring = outstring & Format(.Amount_Actual * TF.mlPerOz / 750, "0.00") 'formatting
