@@ -315,13 +315,10 @@ Partial Public Class TF
 			' No external resources are resolved while loading.
 			xmlDoc.XmlResolver = Nothing
 			' The current data is cleared only once the file has been read.
-			Try
-				xmlDoc.Load(filename)
-			Catch ex As XmlException
-				MessageBox.Show("Not a readable setup file: " & ex.Message)
+			If Not XML_LoadFile(xmlDoc, filename) Then
 				DisableEvents = False
 				Exit Sub
-			End Try
+			End If
 			Initialize()
 			' Only the first two dot-separated parts of the root's first attribute are kept, so
 			' "2.20.3" becomes the Decimal 2.2.

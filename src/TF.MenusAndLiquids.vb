@@ -31,13 +31,10 @@ Partial Public Class TF
 
         If File.Exists(filename) Then
             Dim xmlfile As New XmlDocument
-            Try
-                xmlfile.Load(filename)
-            Catch ex As XmlException
-                MessageBox.Show("Not a readable setup file: " & ex.Message)
+            If Not XML_LoadFile(xmlfile, filename) Then
                 DisableEvents = False
                 Exit Sub
-            End Try
+            End If
 
             Dim myXML As XmlNode 'for reading single nodes
 

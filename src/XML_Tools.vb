@@ -185,6 +185,20 @@ Module XML_Tools
 
     End Sub
 
+    ''' <summary>
+    ''' Reads filename into doc. A file that is not readable XML is reported and gives False, so
+    ''' the caller can stop before clearing any data.
+    ''' </summary>
+    Friend Function XML_LoadFile(ByVal doc As XmlDocument, ByVal filename As String) As Boolean
+        Try
+            doc.Load(filename)
+            Return True
+        Catch ex As XmlException
+            MessageBox.Show("Not a readable setup file: " & ex.Message)
+            Return False
+        End Try
+    End Function
+
     Friend Sub XML_UnitSetupReadItem(ByVal m_node As XmlNode)
 
         ' Items with an unknown type are skipped without error.
