@@ -85,16 +85,12 @@ Module FileFunctions
         ' The first failed copy ends the loop and its error reaches the caller. Files already
         ' copied stay. File.Copy does not overwrite, so an existing destination file counts as a
         ' failure.
-        Try
-            ' Only files directly in the folder are copied; subfolders are not.
-            Dim files() As String = IO.Directory.GetFiles(SourceDirectory)
+        ' Only files directly in the folder are copied; subfolders are not.
+        Dim files() As String = IO.Directory.GetFiles(SourceDirectory)
 
-            For i As Integer = 0 To UBound(files)
-                System.IO.File.Copy(files(i), DestinationDirectory & "\" & files(i).Substring(files(i).LastIndexOf("\") + 1))
-            Next
-        Catch ex As Exception
-            Throw
-        End Try
+        For i As Integer = 0 To UBound(files)
+            System.IO.File.Copy(files(i), DestinationDirectory & "\" & files(i).Substring(files(i).LastIndexOf("\") + 1))
+        Next
     End Sub
 
     ''' <summary>
